@@ -1,5 +1,4 @@
 ' スタブ（代替）: 共通ダイアログ（マスタ検索・店舗選択・パスワード入力）の代わり。
-Imports System.Data.OracleClient
 
 Namespace frmMASTER_GET
     Public Class mfrmMASTER_GET

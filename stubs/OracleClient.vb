@@ -1,6 +1,5 @@
 ' スタブ（代替）: System.Data.OracleClient の代わり。Oracle サーバーはここでは動かないため、
 ' Npgsql を通して PostgreSQL へ中継する薄いクライアント。
-Imports Npgsql
 
 Namespace System.Data.OracleClient
 

@@ -1,6 +1,5 @@
 ' スタブ（代替）: 共通ライブラリ clsCommDB の代わり。INI 設定、DB 接続、メッセージ、
 ' CSV ファイルダイアログ、ログ出力を行う。
-Imports System.Data.OracleClient
 
 Namespace clsCommDB
 

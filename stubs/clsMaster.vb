@@ -1,6 +1,5 @@
 ' スタブ（代替）: マスタ・特売テーブルのアクセスクラス（店舗・担当者・システム・商品・特売名・
 ' 特売明細・ミックスマッチ・JAN）。PostgreSQL（OracleClient 代替経由）を読み書きする。
-Imports System.Data.OracleClient
 
 Namespace clsTENPO
     Public Class mclsTENPO
