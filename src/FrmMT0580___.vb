@@ -181,16 +181,16 @@ Public Class FrmMT0580_変更
         '上下カーソルキー
         If e.KeyCode = Keys.Up Then
             ' ''アップキー
-            If CInt(Me.ActiveControl.Tag) >= 2 Then
+            If CInt(Me.ActiveControl.Tag) >= 3 Then
                 ' The column boxes' Tag holds their row index, set in sub定義_Disp. Up and Down step
-                ' through gtxtC by that index.
+                ' through gtxtC by that index, rows 2 to mintMax (row 1 is hidden), and wrap.
                 gtxtC(CInt(Me.ActiveControl.Tag) - 1).Focus()
             Else
-                gtxtC(74).Focus()
+                gtxtC(mintMax).Focus()
             End If
         ElseIf e.KeyCode = Keys.Down Then
             ' ''ダウンキー
-            If CInt(Me.ActiveControl.Tag) < 74 Then
+            If CInt(Me.ActiveControl.Tag) < mintMax Then
                 gtxtC(CInt(Me.ActiveControl.Tag) + 1).Focus()
             Else
                 gtxtC(2).Focus()
@@ -549,9 +549,9 @@ Public Class FrmMT0580_変更
                 If gobjCommDB.mstrCSV_Write_Name = Nothing Then
                     Exit Function
                 End If
-                ' The last backslash splits the chosen path into folder (strP) and file name
+                ' The last path separator splits the chosen path into folder (strP) and file name
                 ' (strN).
-                ii = .FileName.LastIndexOf("\")
+                ii = .FileName.LastIndexOf(System.IO.Path.DirectorySeparatorChar)
 
                 strN = .FileName.Substring(ii + 1)
                 gobjCommDB.mstrCSV_Write_File_Name = ""
@@ -806,7 +806,7 @@ Public Class FrmMT0580_変更
                 If gobjCommDB.mstrCSV_Raed_Name = Nothing Then
                     Exit Function
                 End If
-                ii = .FileName.LastIndexOf("\")
+                ii = .FileName.LastIndexOf(System.IO.Path.DirectorySeparatorChar)
 
                 strN = .FileName.Substring(ii + 1)
                 If strN.ToUpper Like gobjCommDB.mstrCSV_Raed_Name.ToUpper Then
