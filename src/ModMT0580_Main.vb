@@ -148,7 +148,7 @@ Public Module ModMT0580_Main
     '   取込処理
     '********************************************************************************
     Public gstrCSV_File_Name As String
-    Public gstrCSV_File_Co As String
+    Public gstrCSV_File_Co As Integer
     Public gudtTOKBI() As udtTOKBI
     Public gintLine As Integer
     Public gintCSVLine As Integer
@@ -168,9 +168,9 @@ Public Module ModMT0580_Main
     Public gintPrintType As Integer
     Public gcntFP As cntFkeyPanel.cntFkeyPanel
 
-    Public gdtbTenpo As New DataTable
-    Public gdtbTanto As New DataTable
-    Public gdtbTOKNM As New DataTable
+    Public gdtbTenpo As DataTable
+    Public gdtbTanto As DataTable
+    Public gdtbTOKNM As DataTable
 
     '********************************************************************************
     '   ファンクションキーの色（B:背景 F:文字）
@@ -203,8 +203,15 @@ Public Module ModMT0580_Main
     Public gobjPassWord As frmPassWord.mfrmPassWord
     Public gobjJan As clsJAN.mclsJAN
 
-    ''' <summary>共通オブジェクトの生成（メイン画面の表示前）</summary>
-    Public Sub sub共通オブジェクト生成()
+    ''' <summary>起動準備：プログラム情報の設定と共通オブジェクトの生成（メイン画面の表示前）</summary>
+    Public Sub sub起動準備()
+        gstrPGMID = "MT0580"
+        gstrName = "特売ＣＳＶ取込"
+
+        gdtbTenpo = New DataTable
+        gdtbTanto = New DataTable
+        gdtbTOKNM = New DataTable
+
         gobjCommDB = New clsCommDB.mclsCommDB
         gobjTenpo = New clsTENPO.mclsTENPO
         gobjTanto = New clsTANTO.mclsTANTO
@@ -219,13 +226,10 @@ Public Module ModMT0580_Main
     End Sub
 
     Public Sub Main()
-        gstrPGMID = "MT0580"
-        gstrName = "特売ＣＳＶ取込"
-
         Application.EnableVisualStyles()
         Application.SetCompatibleTextRenderingDefault(False)
 
-        sub共通オブジェクト生成()
+        sub起動準備()
 
         Application.Run(New mFrmMT0580)
     End Sub
