@@ -103,10 +103,10 @@ Public Class RptMT0580_Out
             Me.Fields("CD").Value = Format(gudtTOKBI(intWork2).mintCD, "#0")
             Me.Fields("SDATE").Value = Format(gudtTOKBI(intWork2).mintSDate, "0000/00/00")
             Me.Fields("EDATE").Value = Format(gudtTOKBI(intWork2).mintEDate, "0000/00/00")
-            ' Takes an hhmm integer, for example 930 becomes "09:30". The dates use the same idea
-            ' with an eight-digit value.
-            Me.Fields("STIME").Value = Format(gudtTOKBI(intWork2).mintSTime, "00:00")
-            Me.Fields("ETIME").Value = Format(gudtTOKBI(intWork2).mintETime, "00:00")
+            ' The times are held as hhmmss; the seconds are dropped, for example 93000 becomes
+            ' "09:30". The dates use the same idea with an eight-digit value.
+            Me.Fields("STIME").Value = Format(gudtTOKBI(intWork2).mintSTime \ 100, "00:00")
+            Me.Fields("ETIME").Value = Format(gudtTOKBI(intWork2).mintETime \ 100, "00:00")
             Me.Fields("JAN").Value = Format(gudtTOKBI(intWork2).mlngJAN, "#0")
             Me.Fields("NM").Value = gudtTOKBI(intWork2).mstrName
             Me.Fields("UKIN").Value = Format(gudtTOKBI(intWork2).mdecUkin, "#,##0")

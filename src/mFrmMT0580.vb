@@ -2585,7 +2585,7 @@ Public Class mFrmMT0580
                     .mstrSQL = ""
                     .SubCSV_Insert_SQL(False)
 
-                    .FncSQL_Write_Exec_NO()
+                    blnFnc_KEY = .FncSQL_Write_Exec_NO()
 
                 End If
 
