@@ -73,6 +73,7 @@ CREATE TABLE tokbi (
     tnmtno   integer       NOT NULL DEFAULT 0,
     pgmid    varchar(10),
     upddate  timestamp     NOT NULL DEFAULT now(),
+    delflag  integer       NOT NULL DEFAULT 0,   -- CSV の削除フラグ（明細の書込みで渡される）
     PRIMARY KEY (kaisya, tenpo, cd, jan)
 );
 
