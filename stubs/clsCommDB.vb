@@ -1,6 +1,6 @@
 ' スタブ（代替）: 共通ライブラリ clsCommDB の代わり。INI 設定、DB 接続、メッセージ、
 ' CSV ファイルダイアログ、ログ出力を行う。
-' 設定は <mstrPATH>/INI/初期設定.xml（UTF-8）、ログは XmlLOG_PATH/<実行ファイル名>_yyyyMMdd.log（UTF-8）。
+' 設定は <mstrPATH>/INI/初期設定.xml（UTF-8）、ログは XmlLOG_PATH/LOG_yyyyMMdd.log（UTF-8）。
 
 Namespace clsCommDB
 
@@ -219,14 +219,14 @@ Namespace clsCommDB
             End Try
         End Function
 
-        ''' <summary>ログフォルダの <プログラムID>_yyyyMMdd.log へ日時付きで 1 行追記（XmlLOG="0" は書かない）</summary>
+        ''' <summary>ログフォルダの LOG_yyyyMMdd.log へ日時付きで 1 行追記（XmlLOG="0" は書かない）</summary>
         Public Sub psbログ出力(ByVal strData As String)
             If Xml初期設定 Is Nothing OrElse Xml初期設定.XmlLOG = "0" Then Exit Sub
             Try
                 Dim strDir As String = Xml初期設定.XmlLOG_PATH
                 If strDir = "" Then strDir = Path.Combine(mstrPATH, "LOG")
                 Directory.CreateDirectory(strDir)
-                File.AppendAllText(Path.Combine(strDir, FncPGMID() & "_" & Format(Now, "yyyyMMdd") & ".log"), _
+                File.AppendAllText(Path.Combine(strDir, "LOG_" & Format(Now, "yyyyMMdd") & ".log"), _
                                    Format(Now, "yyyy/MM/dd HH:mm:ss ") & strData & Environment.NewLine, New UTF8Encoding(False))
             Catch ex As Exception
                 ' ログが書けなくても処理は続ける
