@@ -26,7 +26,7 @@ Public Class FrmMT0580_設定
         Me.SuspendLayout()
         Me.Font = New System.Drawing.Font("MS UI Gothic", 14.25!)
         Me.FormBorderStyle = FormBorderStyle.FixedSingle
-        Me.ControlBox = False
+        Me.ControlBox = False   'Text は設定しない（Mono では見出し分だけクライアント領域が縮み、F キー欄が切れる）
         Me.ClientSize = New System.Drawing.Size(1011, 430)
         Me.StartPosition = FormStartPosition.CenterScreen
         Me.KeyPreview = True
