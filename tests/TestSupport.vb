@@ -87,6 +87,14 @@ Public Module TestSupport
         Throw New ArgumentException(strName)
     End Function
 
+    ''' <summary>空にしたフォルダ（一時フォルダの mt0580-test 下、リポジトリごとに別）</summary>
+    Public Function FncTempDir(ByVal strName As String) As String
+        Dim strDir As String = Path.Combine(Path.GetTempPath(), "mt0580-test", strName & FncRepo().Replace("/"c, "_"c))
+        If Directory.Exists(strDir) Then Directory.Delete(strDir, True)
+        Directory.CreateDirectory(strDir)
+        Return strDir
+    End Function
+
     ''' <summary>CSV ファイルを Shift_JIS（取込側の Encoding.Default に合う文字）で書く</summary>
     Public Function FncCSV作成(ByVal strName As String, ByVal ParamArray strLines() As String) As String
         Dim strDir As String = Path.Combine(Path.GetTempPath(), "mt0580-test")
@@ -136,9 +144,10 @@ Public Class DialogAnswerer
             mlstMsg.Add(CStr(frmTop.GetType().GetField("msgbox_text", C_Flags).GetValue(frmTop)))
         End If
         If mque.Count > 0 Then
-            mque.Dequeue()(frmTop)
+            ' 応答はタイマーの外で行う（Mono のタイマーは Tick の中では止まるので、応答の中のキーから開くダイアログにも答えられるように）
+            frmTop.BeginInvoke(mque.Dequeue(), frmTop)
         ElseIf frmTop.GetType().Name = "MessageBoxForm" Then
-            frmTop.Controls.OfType(Of Button)().First().PerformClick()
+            FirstButton(frmTop)
         Else
             frmTop.DialogResult = DialogResult.Cancel
         End If
@@ -148,6 +157,9 @@ Public Class DialogAnswerer
     Public Shared Function Answer(ByVal result As DialogResult) As Action(Of Form)
         Return Sub(f) f.DialogResult = result
     End Function
+
+    ''' <summary>メッセージボックスの最初のボタンを押す（並びの途中で既定の答えをするとき）</summary>
+    Public Shared ReadOnly FirstButton As Action(Of Form) = Sub(f) f.Controls.OfType(Of Button)().First().PerformClick()
 
     ''' <summary>ファイルダイアログでファイルを選ぶ</summary>
     Public Shared Function FileName(ByVal strFile As String) As Action(Of Form)
