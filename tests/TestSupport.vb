@@ -120,6 +120,7 @@ Public Class DialogAnswerer
     Public ReadOnly mlstMsg As New List(Of String)
     ''' <summary>表示されたダイアログの種類（フォームの型名）</summary>
     Public ReadOnly mlstForm As New List(Of String)
+    Private ReadOnly mlstDone As New List(Of Form)
 
     Public Sub New(ByVal ParamArray answers() As Action(Of Form))
         For Each a In answers
@@ -137,8 +138,10 @@ Public Class DialogAnswerer
         For Each f As Form In Application.OpenForms
             If f.Modal AndAlso f.Visible Then frmTop = f
         Next
-        If frmTop Is Nothing OrElse frmTop.Tag Is Me Then Exit Sub
-        frmTop.Tag = Me
+        ' 閉じたフォームは応答済みから外す（同じフォームをもう一度表示するダイアログがあるので）
+        mlstDone.RemoveAll(Function(f) Not f.Visible)
+        If frmTop Is Nothing OrElse mlstDone.Contains(frmTop) Then Exit Sub
+        mlstDone.Add(frmTop)
         mlstForm.Add(frmTop.GetType().Name)
         If frmTop.GetType().Name = "MessageBoxForm" Then
             mlstMsg.Add(CStr(frmTop.GetType().GetField("msgbox_text", C_Flags).GetValue(frmTop)))
