@@ -239,13 +239,12 @@ Namespace DataDynamics.ActiveReports
     ''' <summary>画面表示：1 頁を幅に合わせて表示し、ShowPage で頁を替える</summary>
     Public Class Viewer
         Inherits UserControl
-        Private ReadOnly mpnl As New Panel With {.AutoScroll = True, .Dock = DockStyle.Fill, .BackColor = Color.DimGray}
-        Private ReadOnly mpic As New PictureBox With {.SizeMode = PictureBoxSizeMode.AutoSize}
+        Private WithEvents mpnl As New Panel With {.AutoScroll = True, .Dock = DockStyle.Fill, .BackColor = Color.DimGray}
+        Private mbmpPage As Bitmap
         Private mobjDoc As Document
         Private mintPage As Integer
 
         Public Sub New()
-            mpnl.Controls.Add(mpic)
             Me.Controls.Add(mpnl)
         End Sub
 
@@ -271,17 +270,27 @@ Namespace DataDynamics.ActiveReports
             mintPage = Math.Max(1, Math.Min(intPage, mobjDoc.Pages.Count))
             Dim pg As Page = mobjDoc.Pages(mintPage - 1)
             Dim sngDpi As Single = Math.Max(20, (mpnl.ClientSize.Width - SystemInformation.VerticalScrollBarWidth - 8) / pg.Width)
-            Dim imgOld As Image = mpic.Image
-            mpic.Image = pg.Render(sngDpi)
-            mpic.Location = New Point(4, 4)
-            If imgOld IsNot Nothing Then imgOld.Dispose()
+            If mbmpPage IsNot Nothing Then mbmpPage.Dispose()
+            mbmpPage = pg.Render(sngDpi)
+            mpnl.AutoScrollMinSize = New Size(mbmpPage.Width + 8, mbmpPage.Height + 8)
             mpnl.AutoScrollPosition = New Point(0, 0)
+            mpnl.Invalidate()
+        End Sub
+
+        ''' <summary>頁の画像をスクロール位置に合わせて描く</summary>
+        Private Sub mpnl_Paint(ByVal sender As Object, ByVal e As PaintEventArgs) Handles mpnl.Paint
+            If mbmpPage IsNot Nothing Then e.Graphics.DrawImage(mbmpPage, mpnl.AutoScrollPosition.X + 4, mpnl.AutoScrollPosition.Y + 4, mbmpPage.Width, mbmpPage.Height)
+        End Sub
+
+        Private Sub mpnl_Scroll(ByVal sender As Object, ByVal e As ScrollEventArgs) Handles mpnl.Scroll
+            mpnl.Invalidate()
         End Sub
 
         ''' <summary>上下キー・ホイールで頁の中を送る</summary>
         Protected Overrides Function ProcessCmdKey(ByRef msg As Message, ByVal keyData As Keys) As Boolean
             If keyData = Keys.Up OrElse keyData = Keys.Down Then
                 mpnl.AutoScrollPosition = New Point(0, -mpnl.AutoScrollPosition.Y + If(keyData = Keys.Down, 40, -40))
+                mpnl.Invalidate()
                 Return True
             End If
             Return MyBase.ProcessCmdKey(msg, keyData)
@@ -289,6 +298,7 @@ Namespace DataDynamics.ActiveReports
 
         Protected Overrides Sub OnMouseWheel(ByVal e As MouseEventArgs)
             mpnl.AutoScrollPosition = New Point(0, -mpnl.AutoScrollPosition.Y - e.Delta \ 3)
+            mpnl.Invalidate()
         End Sub
 
         Protected Overrides Sub OnResize(ByVal e As EventArgs)

@@ -32,18 +32,18 @@ Namespace cntHaedPanel
             mlblHP(2).Location = New Point(804, 16)
             mlblHP(2).Size = New Size(200, 24)
             mlblHP(2).TextAlign = ContentAlignment.MiddleRight
-            ' 店舗・端末・担当者（見出しは右寄せ、値は枠付き）
+            ' 店舗・端末・担当者（見出しは右寄せ、値は枠付き）。左端は画面側の処理区分ラベルが重なる所なので空ける
             For i = 0 To 2
-                mlblHP(3 + i * 2).Location = New Point(8 + i * 200, 60)
+                mlblHP(3 + i * 2).Location = New Point(268 + i * 190, 60)
                 mlblHP(3 + i * 2).Size = New Size(100, 26)
                 mlblHP(3 + i * 2).TextAlign = ContentAlignment.MiddleRight
-                mlblHP(4 + i * 2).Location = New Point(108 + i * 200, 60)
+                mlblHP(4 + i * 2).Location = New Point(368 + i * 190, 60)
                 mlblHP(4 + i * 2).Size = New Size(84, 26)
                 mlblHP(4 + i * 2).BorderStyle = BorderStyle.Fixed3D
                 mlblHP(4 + i * 2).BackColor = Color.White
             Next
-            mlblHP(9).Location = New Point(600, 60)
-            mlblHP(9).Size = New Size(260, 26)
+            mlblHP(9).Location = New Point(838, 60)
+            mlblHP(9).Size = New Size(170, 26)
         End Sub
 
         ''' <summary>全項目を消去する</summary>
