@@ -39,8 +39,6 @@ Namespace cntHaedPanel
                 mlblHP(3 + i * 2).TextAlign = ContentAlignment.MiddleRight
                 mlblHP(4 + i * 2).Location = New Point(368 + i * 190, 60)
                 mlblHP(4 + i * 2).Size = New Size(84, 26)
-                mlblHP(4 + i * 2).BorderStyle = BorderStyle.Fixed3D
-                mlblHP(4 + i * 2).BackColor = Color.White
             Next
             mlblHP(9).Location = New Point(838, 60)
             mlblHP(9).Size = New Size(170, 26)
@@ -60,6 +58,11 @@ Namespace cntHaedPanel
             Dim i As Integer
             For i = 0 To 9
                 mlblHP(i).Text = mcntHP_NAME(i)
+            Next
+            ' 値（4・6・8）は入っているときだけ枠付きで出す
+            For i = 4 To 8 Step 2
+                mlblHP(i).BorderStyle = If(mcntHP_NAME(i) = "", BorderStyle.None, BorderStyle.Fixed3D)
+                mlblHP(i).BackColor = If(mcntHP_NAME(i) = "", Me.BackColor, Color.White)
             Next
             Me.Refresh()
         End Sub
