@@ -1,10 +1,54 @@
 ' スタブ（代替）: 共通ダイアログ（マスタ検索・店舗選択・パスワード入力）の代わり。
 ' 画面は最小限の WinForms。マスタは PostgreSQL（OracleConnection 代替の mnpgConnection）から読む。
 
+Namespace frmDialog
+    ''' <summary>3 つのダイアログに共通：確定・取消ボタン、Enter/F12 で確定、Esc/F1 で取消</summary>
+    Public MustInherit Class frmDialog基本
+        Inherits Form
+        Protected WithEvents btnOK As New Button
+        Protected WithEvents btnCancel As New Button
+
+        Protected Sub New(ByVal intWidth As Integer, ByVal intHeight As Integer)
+            Me.Font = New Font("MS UI Gothic", 11.25!)
+            Me.ClientSize = New Size(intWidth, intHeight)
+            Me.FormBorderStyle = FormBorderStyle.FixedDialog
+            Me.MaximizeBox = False
+            Me.MinimizeBox = False
+            Me.ShowInTaskbar = False
+            Me.StartPosition = FormStartPosition.CenterScreen
+            Me.KeyPreview = True
+            btnOK.SetBounds(intWidth - 192, intHeight - 44, 88, 36)
+            btnOK.Text = "F12 確定"
+            btnCancel.SetBounds(intWidth - 96, intHeight - 44, 88, 36)
+            btnCancel.Text = "F1 戻る"
+            Me.Controls.AddRange(New Control() {btnOK, btnCancel})
+        End Sub
+
+        Protected MustOverride Sub subOK()
+        Protected MustOverride Sub subCancel()
+
+        Protected Overrides Sub OnKeyDown(ByVal e As KeyEventArgs)
+            MyBase.OnKeyDown(e)
+            Select Case e.KeyCode
+                Case Keys.Enter, Keys.F12 : subOK() : e.Handled = True
+                Case Keys.Escape, Keys.F1 : subCancel() : e.Handled = True
+            End Select
+        End Sub
+
+        Private Sub btnOK_Click(ByVal sender As Object, ByVal e As EventArgs) Handles btnOK.Click
+            subOK()
+        End Sub
+
+        Private Sub btnCancel_Click(ByVal sender As Object, ByVal e As EventArgs) Handles btnCancel.Click
+            subCancel()
+        End Sub
+    End Class
+End Namespace
+
 Namespace frmMASTER_GET
     ''' <summary>マスタ検索（本プログラムが使うのはマスタ 14 = 担当者 のみ）</summary>
     Public Class mfrmMASTER_GET
-        Inherits Form
+        Inherits frmDialog.frmDialog基本
         Public mobjCmn As clsCommDB.mclsCommDB
         Public mcnnMate As OracleConnection
         '検索条件（本プログラムは常に Flag = False で呼ぶため条件は使わない）
@@ -22,18 +66,9 @@ Namespace frmMASTER_GET
         Public mlngOutCD As Long
 
         Private WithEvents lvwMaster As New ListView
-        Private WithEvents btnOK As New Button
-        Private WithEvents btnCancel As New Button
 
         Public Sub New()
-            Me.Font = New Font("MS UI Gothic", 11.25!)
-            Me.ClientSize = New Size(400, 440)
-            Me.FormBorderStyle = FormBorderStyle.FixedDialog
-            Me.MaximizeBox = False
-            Me.MinimizeBox = False
-            Me.ShowInTaskbar = False
-            Me.StartPosition = FormStartPosition.CenterScreen
-            Me.KeyPreview = True
+            MyBase.New(400, 440)
             With lvwMaster
                 .SetBounds(8, 8, 384, 380)
                 .Anchor = AnchorStyles.Top Or AnchorStyles.Bottom Or AnchorStyles.Left Or AnchorStyles.Right
@@ -44,13 +79,9 @@ Namespace frmMASTER_GET
                 .Columns.Add("コード", 90)
                 .Columns.Add("名称", 270)
             End With
-            btnOK.SetBounds(208, 396, 88, 36)
-            btnOK.Text = "F12 確定"
-            btnCancel.SetBounds(304, 396, 88, 36)
-            btnCancel.Text = "F1 戻る"
             btnOK.Anchor = AnchorStyles.Bottom Or AnchorStyles.Right
             btnCancel.Anchor = AnchorStyles.Bottom Or AnchorStyles.Right
-            Me.Controls.AddRange(New Control() {lvwMaster, btnOK, btnCancel})
+            Me.Controls.Add(lvwMaster)
         End Sub
 
         Protected Overrides Sub OnLoad(ByVal e As EventArgs)
@@ -84,37 +115,23 @@ Namespace frmMASTER_GET
             Me.ActiveControl = lvwMaster
         End Sub
 
-        Private Sub subOK()
+        Protected Overrides Sub subOK()
             If lvwMaster.SelectedItems.Count = 0 Then Exit Sub
             mlngOutCD = CLng(lvwMaster.SelectedItems(0).Tag)
             mblnOutFlag = True
             Me.DialogResult = DialogResult.OK
         End Sub
 
-        Private Sub subCancel()
+        Protected Overrides Sub subCancel()
             mblnOutFlag = False
             Me.DialogResult = DialogResult.Cancel
         End Sub
 
-        Protected Overrides Sub OnKeyDown(ByVal e As KeyEventArgs)
-            MyBase.OnKeyDown(e)
-            Select Case e.KeyCode
-                Case Keys.Enter, Keys.F12 : subOK() : e.Handled = True
-                Case Keys.Escape, Keys.F1 : subCancel() : e.Handled = True
-            End Select
-        End Sub
 
         Private Sub lvwMaster_DoubleClick(ByVal sender As Object, ByVal e As EventArgs) Handles lvwMaster.DoubleClick
             subOK()
         End Sub
 
-        Private Sub btnOK_Click(ByVal sender As Object, ByVal e As EventArgs) Handles btnOK.Click
-            subOK()
-        End Sub
-
-        Private Sub btnCancel_Click(ByVal sender As Object, ByVal e As EventArgs) Handles btnCancel.Click
-            subCancel()
-        End Sub
     End Class
 End Namespace
 
@@ -132,7 +149,7 @@ Namespace frm店舗選択
     ''' mint店舗選択 は選択方式（本プログラムは 10 = 店舗を自由に複数選択 のみ）。
     ''' </summary>
     Public Class mfrm店舗選択
-        Inherits Form
+        Inherits frmDialog.frmDialog基本
         Public mcnnMate As OracleConnection
         Public gobjcommDB As clsCommDB.mclsCommDB
         Public mint店舗選択 As Integer
@@ -145,25 +162,12 @@ Namespace frm店舗選択
 
         Private mudtWork As New List(Of udtTENPO_SET)
         Private WithEvents lstTenpo As New CheckedListBox
-        Private WithEvents btnOK As New Button
-        Private WithEvents btnCancel As New Button
 
         Public Sub New()
-            Me.Font = New Font("MS UI Gothic", 11.25!)
-            Me.ClientSize = New Size(360, 440)
-            Me.FormBorderStyle = FormBorderStyle.FixedDialog
-            Me.MaximizeBox = False
-            Me.MinimizeBox = False
-            Me.ShowInTaskbar = False
-            Me.StartPosition = FormStartPosition.CenterScreen
-            Me.KeyPreview = True
+            MyBase.New(360, 440)
             lstTenpo.SetBounds(8, 8, 344, 380)
             lstTenpo.CheckOnClick = True
-            btnOK.SetBounds(168, 396, 88, 36)
-            btnOK.Text = "F12 確定"
-            btnCancel.SetBounds(264, 396, 88, 36)
-            btnCancel.Text = "F1 戻る"
-            Me.Controls.AddRange(New Control() {lstTenpo, btnOK, btnCancel})
+            Me.Controls.Add(lstTenpo)
         End Sub
 
         ''' <summary>全店舗のチェックを外す</summary>
@@ -213,7 +217,7 @@ Namespace frm店舗選択
             Return False
         End Function
 
-        Private Sub subOK()
+        Protected Overrides Sub subOK()
             Dim udt As udtTENPO_SET
             ReDim mudtTENPO_SET(Math.Max(mudtWork.Count - 1, 0))
             For i As Integer = 0 To mudtWork.Count - 1
@@ -226,60 +230,33 @@ Namespace frm店舗選択
             Me.DialogResult = DialogResult.OK
         End Sub
 
-        Private Sub subCancel()
+        Protected Overrides Sub subCancel()
             mblnOutFlag = False
             Me.DialogResult = DialogResult.Cancel
         End Sub
 
-        Protected Overrides Sub OnKeyDown(ByVal e As KeyEventArgs)
-            MyBase.OnKeyDown(e)
-            Select Case e.KeyCode
-                Case Keys.Enter, Keys.F12 : subOK() : e.Handled = True
-                Case Keys.Escape, Keys.F1 : subCancel() : e.Handled = True
-            End Select
-        End Sub
 
-        Private Sub btnOK_Click(ByVal sender As Object, ByVal e As EventArgs) Handles btnOK.Click
-            subOK()
-        End Sub
-
-        Private Sub btnCancel_Click(ByVal sender As Object, ByVal e As EventArgs) Handles btnCancel.Click
-            subCancel()
-        End Sub
     End Class
 End Namespace
 
 Namespace frmPassWord
     ''' <summary>パスワード入力（数字）。確定で mintPassWord に入力値、取消では 0（パスワードなし扱いで一致しない）。</summary>
     Public Class mfrmPassWord
-        Inherits Form
+        Inherits frmDialog.frmDialog基本
         Public mintPassWord As Integer
 
         Private WithEvents txtPassWord As New TextBox
         Private lblPassWord As New Label
-        Private WithEvents btnOK As New Button
-        Private WithEvents btnCancel As New Button
 
         Public Sub New()
-            Me.Font = New Font("MS UI Gothic", 11.25!)
+            MyBase.New(300, 120)
             Me.Text = "パスワード入力"
-            Me.ClientSize = New Size(300, 120)
-            Me.FormBorderStyle = FormBorderStyle.FixedDialog
-            Me.MaximizeBox = False
-            Me.MinimizeBox = False
-            Me.ShowInTaskbar = False
-            Me.StartPosition = FormStartPosition.CenterScreen
-            Me.KeyPreview = True
             lblPassWord.SetBounds(12, 14, 276, 20)
             lblPassWord.Text = "パスワードを入力してください。"
             txtPassWord.SetBounds(12, 40, 276, 24)
             txtPassWord.PasswordChar = "*"c
             txtPassWord.MaxLength = 9
-            btnOK.SetBounds(108, 76, 88, 36)
-            btnOK.Text = "F12 確定"
-            btnCancel.SetBounds(200, 76, 88, 36)
-            btnCancel.Text = "F1 戻る"
-            Me.Controls.AddRange(New Control() {lblPassWord, txtPassWord, btnOK, btnCancel})
+            Me.Controls.AddRange(New Control() {lblPassWord, txtPassWord})
         End Sub
 
         Protected Overrides Sub OnVisibleChanged(ByVal e As EventArgs)
@@ -296,30 +273,16 @@ Namespace frmPassWord
             If (e.KeyChar < "0"c OrElse e.KeyChar > "9"c) AndAlso Not Char.IsControl(e.KeyChar) Then e.Handled = True
         End Sub
 
-        Private Sub subOK()
+        Protected Overrides Sub subOK()
             mintPassWord = CInt(Val(txtPassWord.Text))
             Me.DialogResult = DialogResult.OK
         End Sub
 
-        Private Sub subCancel()
+        Protected Overrides Sub subCancel()
             mintPassWord = 0
             Me.DialogResult = DialogResult.Cancel
         End Sub
 
-        Protected Overrides Sub OnKeyDown(ByVal e As KeyEventArgs)
-            MyBase.OnKeyDown(e)
-            Select Case e.KeyCode
-                Case Keys.Enter, Keys.F12 : subOK() : e.Handled = True
-                Case Keys.Escape, Keys.F1 : subCancel() : e.Handled = True
-            End Select
-        End Sub
 
-        Private Sub btnOK_Click(ByVal sender As Object, ByVal e As EventArgs) Handles btnOK.Click
-            subOK()
-        End Sub
-
-        Private Sub btnCancel_Click(ByVal sender As Object, ByVal e As EventArgs) Handles btnCancel.Click
-            subCancel()
-        End Sub
     End Class
 End Namespace
