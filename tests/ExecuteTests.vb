@@ -13,10 +13,15 @@ Public Class ExecuteTests
         Dim strLog = Path.Combine("/tmp/mt0580/log", "LOG_" & Format(Now, "yyyyMMdd") & ".log")
         Dim intLog = If(File.Exists(strLog), File.ReadAllLines(strLog).Length, 0)
 
-        Using dlg As New DialogAnswerer()
+        Dim strCo As String = Nothing
+        Using dlg As New DialogAnswerer(Sub(f)
+                                            strCo = frm.lblTOKNM_Co.Text & "/" & frm.lblTOKBI_Co.Text
+                                            DialogAnswerer.FirstButton(f)
+                                        End Sub)
             subKey(frm, Keys.F12)
             Assert.Equal({"実行処理を終了しました。"}, dlg.mlstMsg)
         End Using
+        Assert.Equal("2/3", strCo)
 
         ' 新しい特売名 (1,200) (2,200)、明細 3 行、第２テーブルは対象外 0 の 2 行だけ（見本の 1 行ずつに加えて）
         Assert.Equal("3/4/3", Fnc件数())
