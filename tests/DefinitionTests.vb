@@ -58,7 +58,7 @@ Public Class DefinitionTests
     End Sub
 
     <Fact>
-    Public Sub Shift_F9で列を変えて書出し_F3で戻して_読込むと書き出した列が出る()
+    Public Sub Shift_F9で列を変えて書出し_F3で戻して_読込むと書き出した列が出て_F5で初期化()
         subDB再読込()
         Dim frm = Fnc起動()
         Dim strFile = Path.Combine(FncTempDir("def"), "MT0580_x.xml")
@@ -72,6 +72,13 @@ Public Class DefinitionTests
                 Assert.Equal("2", gtxtC(3).Text)
                 subKey(d, Keys.F8)
                 Assert.Equal("9", gtxtC(3).Text)
+                ' F5（F10 初期化）は全行を外して列 0 に、F3 で定義の値に戻る
+                subKey(d, Keys.F5)
+                Assert.All(gtxtC.Skip(2), Sub(c) Assert.Equal("0", c.Text))
+                Assert.All(gChkT.Skip(2), Sub(c) Assert.False(c.Checked))
+                subKey(d, Keys.F3)
+                Assert.Equal("9", gtxtC(3).Text)
+                Assert.True(gChkT(3).Checked)
             End Sub,
             DialogAnswerer.FileName(strFile), DialogAnswerer.FirstButton, DialogAnswerer.FirstButton, DialogAnswerer.FileName(strFile))
         Assert.Contains("を登録しました。", dlg.mlstMsg.Last())
