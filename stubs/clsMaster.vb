@@ -18,6 +18,18 @@ Friend Module modMasterSQL
         cmd.Parameters.AddWithValue(strName, If(objValue, DBNull.Value))
     End Sub
 
+    ''' <summary>更新系の実行。失敗は False（メッセージは呼び出し側）</summary>
+    Friend Function FncExecute(ByVal cmd As NpgsqlCommand) As Boolean
+        Using cmd
+            Try
+                cmd.ExecuteNonQuery()
+                Return True
+            Catch ex As Exception
+                Return False
+            End Try
+        End Using
+    End Function
+
     ''' <summary>1 件以上あれば True</summary>
     Friend Function FncExists(ByVal cmd As NpgsqlCommand) As Boolean
         Using cmd
@@ -195,26 +207,20 @@ Namespace clsTOKNM
 
         ''' <summary>strSQL を mtrnOracle の中で実行。失敗は False（メッセージは呼び出し側）</summary>
         Public Function FncSQL_Write_Exec_NO(ByVal strSQL As String) As Boolean
-            Try
-                Using cmd As NpgsqlCommand = FncCommand(mcnnMate, strSQL, mtrnOracle)
-                    SubParam(cmd, "kaisya", mintKaisya)
-                    SubParam(cmd, "tenpo", mintTenpo)
-                    SubParam(cmd, "cd", mintCd)
-                    With mudtTOKNM(0)
-                        SubParam(cmd, "nm", .mstrNM)
-                        SubParam(cmd, "strdate", .mintSTRDATE)
-                        SubParam(cmd, "enddate", .mintENDDATE)
-                        SubParam(cmd, "strtime", .mintSTRTIME)
-                        SubParam(cmd, "endtime", .mintENDTIME)
-                        SubParam(cmd, "tnmtno", .mintTNMTNO)
-                        SubParam(cmd, "pgmid", .mstrPGMID)
-                    End With
-                    cmd.ExecuteNonQuery()
-                End Using
-                Return True
-            Catch ex As Exception
-                Return False
-            End Try
+            Dim cmd As NpgsqlCommand = FncCommand(mcnnMate, strSQL, mtrnOracle)
+            SubParam(cmd, "kaisya", mintKaisya)
+            SubParam(cmd, "tenpo", mintTenpo)
+            SubParam(cmd, "cd", mintCd)
+            With mudtTOKNM(0)
+                SubParam(cmd, "nm", .mstrNM)
+                SubParam(cmd, "strdate", .mintSTRDATE)
+                SubParam(cmd, "enddate", .mintENDDATE)
+                SubParam(cmd, "strtime", .mintSTRTIME)
+                SubParam(cmd, "endtime", .mintENDTIME)
+                SubParam(cmd, "tnmtno", .mintTNMTNO)
+                SubParam(cmd, "pgmid", .mstrPGMID)
+            End With
+            Return FncExecute(cmd)
         End Function
     End Class
 End Namespace
@@ -275,31 +281,25 @@ Namespace clsTOKBI
 
         ''' <summary>mstrSQL を mtrnOracle の中で実行。失敗は False（メッセージは呼び出し側）</summary>
         Public Function FncSQL_Write_Exec_NO() As Boolean
-            Try
-                Using cmd As NpgsqlCommand = FncCommand(mcnnMate, mstrSQL, mtrnOracle)
-                    SubParam(cmd, "kaisya", mintKaisya)
-                    SubParam(cmd, "tenpo", mintTenpo)
-                    SubParam(cmd, "cd", mintCd)
-                    SubParam(cmd, "jan", mlngJAN)
-                    With mudtM(0)
-                        SubParam(cmd, "strdate", .intSTRDATE)
-                        SubParam(cmd, "enddate", .intENDDATE)
-                        SubParam(cmd, "strtime", .intSTRTIME)
-                        SubParam(cmd, "endtime", .intENDTIME)
-                        SubParam(cmd, "ukin", .decUKIN)
-                        SubParam(cmd, "dkin", .decDKIN)
-                        SubParam(cmd, "mix", .intMIX)
-                        SubParam(cmd, "taisyo", .intTAISYO)
-                        SubParam(cmd, "delflag", .intDELFLAG)
-                    End With
-                    SubParam(cmd, "tnmtno", mintTNMTNO)
-                    SubParam(cmd, "pgmid", mstrPGMID)
-                    cmd.ExecuteNonQuery()
-                End Using
-                Return True
-            Catch ex As Exception
-                Return False
-            End Try
+            Dim cmd As NpgsqlCommand = FncCommand(mcnnMate, mstrSQL, mtrnOracle)
+            SubParam(cmd, "kaisya", mintKaisya)
+            SubParam(cmd, "tenpo", mintTenpo)
+            SubParam(cmd, "cd", mintCd)
+            SubParam(cmd, "jan", mlngJAN)
+            With mudtM(0)
+                SubParam(cmd, "strdate", .intSTRDATE)
+                SubParam(cmd, "enddate", .intENDDATE)
+                SubParam(cmd, "strtime", .intSTRTIME)
+                SubParam(cmd, "endtime", .intENDTIME)
+                SubParam(cmd, "ukin", .decUKIN)
+                SubParam(cmd, "dkin", .decDKIN)
+                SubParam(cmd, "mix", .intMIX)
+                SubParam(cmd, "taisyo", .intTAISYO)
+                SubParam(cmd, "delflag", .intDELFLAG)
+            End With
+            SubParam(cmd, "tnmtno", mintTNMTNO)
+            SubParam(cmd, "pgmid", mstrPGMID)
+            Return FncExecute(cmd)
         End Function
     End Class
 End Namespace
