@@ -18,8 +18,12 @@ runner=$(dirname "$(find ~/.nuget/packages/xunit.runner.console -path '*tools/ne
 cp "$runner"/* "$out"/
 cd "$out"
 set +e
-MONO_IOMAP=all xvfb-run -a -s "-screen 0 1280x1024x24" mono xunit.console.exe MT0580.Tests.dll -parallel none -noshadow 2>&1 | tee /tmp/mt0580-test.log
-rc=${PIPESTATUS[0]}
+for try in 1 2; do
+    MONO_IOMAP=all xvfb-run -a -s "-screen 0 1280x1024x24" mono xunit.console.exe MT0580.Tests.dll -parallel none -noshadow 2>&1 | tee /tmp/mt0580-test.log
+    rc=${PIPESTATUS[0]}
+    # xvfb-run の画面に繋がらなかったときだけもう一度
+    grep -q "Could not open display" /tmp/mt0580-test.log || break
+done
 set -e
 sum=$(grep -o "Total: [0-9]*, Errors: [0-9]*, Failed: [0-9]*, Skipped: [0-9]*" /tmp/mt0580-test.log | tail -n 1 || true)
 if [ -n "$sum" ]; then
