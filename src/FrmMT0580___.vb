@@ -473,6 +473,7 @@ Public Class FrmMT0580_変更
 
         gobjWriteFD = New SaveFileDialog
         objCommDB.mintCSV_Write_Status = Fnc定義_write_File_Get()
+        gobjWriteFD.Dispose()
         gobjWriteFD = Nothing
 
 
@@ -732,6 +733,7 @@ Public Class FrmMT0580_変更
         gobjReadFD = New OpenFileDialog
 
         objCommDB.mintCSV_Read_Status = fnc定義_Read_File_Get()
+        gobjReadFD.Dispose()
         gobjReadFD = Nothing
 
         Select Case objCommDB.mintCSV_Read_Status

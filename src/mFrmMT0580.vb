@@ -358,6 +358,7 @@ Public Class mFrmMT0580
                 gintPrintType = 1   'エラー確認  
 
                 FrmPrint.ShowDialog()
+                FrmPrint.Dispose()
                 FrmPrint = Nothing
 
             Case 6 'F6 プレビュー
@@ -376,6 +377,7 @@ Public Class mFrmMT0580
 
 
                 FrmPrint.ShowDialog()
+                FrmPrint.Dispose()
                 FrmPrint = Nothing
 
                 ' メッセージ表示；
@@ -408,9 +410,10 @@ Public Class mFrmMT0580
                     gintPrintType = 3
 
                     FrmPrint.ShowDialog()
-                    FrmPrint = Nothing
 
                 End If
+                FrmPrint.Dispose()
+                FrmPrint = Nothing
 
 
             Case 8 ' F8 CSVファイル書込み
@@ -421,6 +424,7 @@ Public Class mFrmMT0580
                 Dim Frm As New FrmMT0580_変更
                 Frm.gblnRead_only = True
                 Frm.ShowDialog()
+                Frm.Dispose()
                 Frm = Nothing
                 CntFP.cntsubFP_Disp(1)
 
@@ -511,6 +515,7 @@ Public Class mFrmMT0580
             Case 17 ' F17 設定
                 Dim FrmSet As New FrmMT0580_設定
                 FrmSet.ShowDialog()
+                FrmSet.Dispose()
                 FrmSet = Nothing
                 CntFP.cntsubFP_Disp(1)
 
@@ -530,6 +535,7 @@ Public Class mFrmMT0580
                     sub画面初期化()
                 End If
 
+                Frm.Dispose()
                 Frm = Nothing
                 CntFP.cntsubFP_Disp(1)
 
@@ -608,6 +614,7 @@ Public Class mFrmMT0580
                 End If
             End If
 
+            .Dispose()
             mfrmMASTER_GET = Nothing
         End With
 
@@ -696,8 +703,10 @@ Public Class mFrmMT0580
         gobjToknm = Nothing
         gobjTokbi = Nothing
         gobjMixmt = Nothing
+        gobjPassWord.Dispose()
         gobjPassWord = Nothing
         gobjJan = Nothing
+        gFrm店舗選択.Dispose()
         gFrm店舗選択 = Nothing
     End Sub
 

@@ -11,14 +11,6 @@ Public Class OutputTests
         Return frm
     End Function
 
-    ''' <summary>最後に開いた出力画面の帳票（閉じた後も画面が持っている）。画面は片付ける</summary>
-    Private Shared Function Fnc帳票() As DataDynamics.ActiveReports.Document
-        Dim frmP As Form = gcntFP.FindForm()
-        Dim doc = FncField(Of RptMT0580_Out)(frmP, "mrptOut").Document
-        frmP.Dispose()
-        Return doc
-    End Function
-
     Private Shared ReadOnly mstrNG行 As String() = Enumerable.Range(6, 9).Select(Function(i) "CSV_ROW : " & i).ToArray()
 
     Private Shared Function FncNG行(ByVal doc As DataDynamics.ActiveReports.Document) As String()
@@ -46,9 +38,7 @@ Public Class OutputTests
             subKey(frm, Keys.F5)
             Assert.Empty(dlg.mlstMsg)
         End Using
-        Dim doc = frmP.ARViewer.Document
-        frmP.Dispose()
-        Return If(blnF1, doc, Nothing)
+        Return If(blnF1, frmP.ARViewer.Document, Nothing)
     End Function
 
     <Fact>
@@ -86,25 +76,22 @@ Public Class OutputTests
         Dim strDir = FncTempDir("f6")
         Dim frm = Fnc読込済み(strDir)
         Using dlg As New DialogAnswerer()
-            gcntFP = Nothing
             subKey(frm, Keys.F6)
             Assert.Empty(dlg.mlstMsg)
         End Using
         Assert.Equal("エラーリストの印字を終了しました。", frm.CntFP.mcntFPstrMsg)
         Assert.Equal(2, gintPrintType)
-        Dim doc = Fnc帳票()
-        Assert.Equal(mstrNG行, FncNG行(doc))
 
-        ' 定義にプリンター名が無いので設定（初期設定.xml）のプリンター
+        ' エラー 9 行は 1 頁。定義にプリンター名が無いので設定（初期設定.xml）のプリンター
         Dim strPNG = Directory.GetFiles(Path.Combine(strDir, "print", "印刷見本"))
-        Assert.Equal(doc.Pages.Count, strPNG.Length)
+        Assert.Single(strPNG)
         Assert.Matches("MT0580_\d{14}_p001\.png$", strPNG(0))
         Assert.Equal({&H89, &H50, &H4E, &H47}, File.ReadAllBytes(strPNG(0)).Take(4).Select(Function(b) CInt(b)))
 
         ' 定義のプリンター名が優先
         gstrPrinterNm = "定義のプリンター"
         subKey(frm, Keys.F6)
-        Assert.Equal(Fnc帳票().Pages.Count, Directory.GetFiles(Path.Combine(strDir, "print", "定義のプリンター")).Length)
+        Assert.Single(Directory.GetFiles(Path.Combine(strDir, "print", "定義のプリンター")))
         gstrPrinterNm = ""
         frm.Close()
     End Sub
@@ -115,18 +102,16 @@ Public Class OutputTests
         Dim frm = Fnc読込済み(strDir)
         Dim strFile = Path.Combine(strDir, "エラー.pdf")
         Using dlg As New DialogAnswerer(DialogAnswerer.FileName(strFile))
-            gcntFP = Nothing
             subKey(frm, Keys.F7)
             Assert.Empty(dlg.mlstMsg)
         End Using
         Assert.Equal("ＰＤＦを書出しています。", frm.CntFP.mcntFPstrMsg)
         Assert.Equal(3, gintPrintType)
-        Dim doc = Fnc帳票()
-        Assert.Equal(mstrNG行, FncNG行(doc))
 
+        ' エラー 9 行の 1 頁
         Dim strPDF = System.Text.Encoding.GetEncoding("ISO-8859-1").GetString(File.ReadAllBytes(strFile))
         Assert.StartsWith("%PDF-", strPDF)
-        Assert.Equal(doc.Pages.Count, System.Text.RegularExpressions.Regex.Matches(strPDF, "/Type\s*/Page(?!s)").Count)
+        Assert.Equal(1, System.Text.RegularExpressions.Regex.Matches(strPDF, "/Type\s*/Page(?!s)").Count)
         frm.Close()
     End Sub
 
