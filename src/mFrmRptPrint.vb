@@ -151,10 +151,6 @@ Public Class mFrmRptPrint
         If e.KeyCode >= Keys.F1 And e.KeyCode <= Keys.F12 Then
             CntFP.cntFkey_Down_Chk(e.KeyCode - (System.Windows.Forms.Keys.F1 - 1))
             e.Handled = True
-        ElseIf e.KeyCode = Keys.PageUp Then
-            CntFP.cntFkey_Down_Chk(7)
-        ElseIf e.KeyCode = Keys.PageDown Then
-            CntFP.cntFkey_Down_Chk(8)
         End If
     End Sub
 

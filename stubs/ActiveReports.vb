@@ -286,21 +286,6 @@ Namespace DataDynamics.ActiveReports
             mpnl.Invalidate()
         End Sub
 
-        ''' <summary>上下キー・ホイールで頁の中を送る</summary>
-        Protected Overrides Function ProcessCmdKey(ByRef msg As Message, ByVal keyData As Keys) As Boolean
-            If keyData = Keys.Up OrElse keyData = Keys.Down Then
-                mpnl.AutoScrollPosition = New Point(0, -mpnl.AutoScrollPosition.Y + If(keyData = Keys.Down, 40, -40))
-                mpnl.Invalidate()
-                Return True
-            End If
-            Return MyBase.ProcessCmdKey(msg, keyData)
-        End Function
-
-        Protected Overrides Sub OnMouseWheel(ByVal e As MouseEventArgs)
-            mpnl.AutoScrollPosition = New Point(0, -mpnl.AutoScrollPosition.Y - e.Delta \ 3)
-            mpnl.Invalidate()
-        End Sub
-
         Protected Overrides Sub OnResize(ByVal e As EventArgs)
             MyBase.OnResize(e)
             If mintPage > 0 Then ShowPage(mintPage)

@@ -4,16 +4,7 @@
 Namespace System.Data.OracleClient
 
     Public Class OracleConnection
-        Implements IDisposable
-
         Friend mnpgConnection As NpgsqlConnection
-
-        Public Sub New()
-        End Sub
-
-        Public Sub New(ByVal strConnectionString As String)
-            ConnectionString = strConnectionString
-        End Sub
 
         Public Property ConnectionString As String
 
@@ -34,20 +25,14 @@ Namespace System.Data.OracleClient
         End Sub
 
         Public Function BeginTransaction() As OracleTransaction
-            Return New OracleTransaction(Me, mnpgConnection.BeginTransaction())
+            Return New OracleTransaction(mnpgConnection.BeginTransaction())
         End Function
-
-        Public Sub Dispose() Implements IDisposable.Dispose
-            Close()
-        End Sub
     End Class
 
     Public Class OracleTransaction
-        Friend mobjConnection As OracleConnection
         Friend mnpgTransaction As NpgsqlTransaction
 
-        Friend Sub New(ByVal objConnection As OracleConnection, ByVal npgTransaction As NpgsqlTransaction)
-            mobjConnection = objConnection
+        Friend Sub New(ByVal npgTransaction As NpgsqlTransaction)
             mnpgTransaction = npgTransaction
         End Sub
 
