@@ -43,28 +43,29 @@ Public Class ExecuteTests
     Public Sub 新規と変更の指定_削除の行()
         subDB再読込()
         Dim frm = Fnc起動()
-        ' 既存の明細 (1,100,4901234567894) を削除し、既存の特売 100 に新しい商品を足す
-        Dim strFile = FncCSV作成("削除.csv", ImportTests.C_種別, ImportTests.C_ヘッド,
-            "1,100,20261201,20261231,0900,2100,歳末大売出し,4901234567894,178,120,0,0,1",
-            "1,100,20261201,20261231,0900,2100,歳末大売出し,4901234567900,128,80,0,0,0")
+        ' 既存の明細 (1,100,4901234567894) を削除する行
+        Dim str既存削除 = "1,100,20261201,20261231,0900,2100,歳末大売出し,4901234567894,178,120,0,0,1"
 
-        ' 変更だけ：既存の行は削除され（第２テーブルには削除の印の行）、新しい行は書かれない
-        ImportTests.sub検索と読込(frm, strFile)
-        frm.chkNEW.Checked = False
-        Using dlg As New DialogAnswerer()
-            subKey(frm, Keys.F12)
-        End Using
-        Assert.Empty(FncSQL("SELECT jan FROM tokbi WHERE cd = 100"))
-        Assert.Equal({"4901234567894:1"}, FncSQL("SELECT jan||':'||delflag FROM stokbi WHERE cd = 100"))
-
-        ' 新規だけ：新しい行が書かれ、削除の行は書かれない
-        ImportTests.sub検索と読込(frm, strFile)
+        ' 新規だけ：新しい行は書かれ、既存の行（削除）は書かれない
+        ImportTests.sub検索と読込(frm, FncCSV作成("新規.csv", ImportTests.C_種別, ImportTests.C_ヘッド, str既存削除,
+            "1,100,20261201,20261231,0900,2100,歳末大売出し,4901234567900,128,80,0,0,0"))
         frm.chkNEW.Checked = True
         frm.chkUPDATE.Checked = False
         Using dlg As New DialogAnswerer()
             subKey(frm, Keys.F12)
         End Using
+        Assert.Equal({"4901234567894", "4901234567900"}, FncSQL("SELECT jan FROM tokbi WHERE cd = 100 ORDER BY jan"))
+
+        ' 変更だけ：既存の行は削除され（第２テーブルには削除の印の行）、新しい行は書かれない
+        ImportTests.sub検索と読込(frm, FncCSV作成("変更.csv", ImportTests.C_種別, ImportTests.C_ヘッド, str既存削除,
+            "1,100,20261201,20261231,0900,2100,歳末大売出し,4901234567917,168,95,0,0,0"))
+        frm.chkNEW.Checked = False
+        frm.chkUPDATE.Checked = True
+        Using dlg As New DialogAnswerer()
+            subKey(frm, Keys.F12)
+        End Using
         Assert.Equal({"4901234567900"}, FncSQL("SELECT jan FROM tokbi WHERE cd = 100 ORDER BY jan"))
+        Assert.Contains("4901234567894:1", FncSQL("SELECT jan||':'||delflag FROM stokbi WHERE cd = 100"))
         frm.Close()
     End Sub
 

@@ -55,6 +55,30 @@ Public Class ImportTests
     End Sub
 
     <Fact>
+    Public Sub 画面から入れる定義の項目は画面の値が各行に入る()
+        subDB再読込()
+        Dim frm = Fnc起動()
+        For Each i In {3, 4, 5, 6, 7, 8}
+            gudt項目Data(i).intFlag = 0
+        Next
+        frm.sub画面初期化()
+        frm.txt特売.Text = "200"
+        frm.txt特売名.Text = "冬の特売"
+        frm.Txt開始日付.Text = "2026/12/01"
+        frm.Txt終了日付.Text = "20261224"
+        frm.txt開始時間.Text = "0930"
+        frm.txt終了時間.Text = "2000"
+
+        sub検索と読込(frm, FncCSV作成("画面.csv", C_種別, C_ヘッド, "1,0,0,0,0,0,,4901234567894,150,100,0,0,0"))
+        Assert.Equal("1", frm.lblOK_Co.Text)
+        With gudtTOKBI(1)
+            Assert.Equal({200, 20261201, 20261224, 93000, 200000}, {.mintCD, .mintSDate, .mintEDate, .mintSTime, .mintETime})
+            Assert.Equal("冬の特売", .mstrName)
+        End With
+        frm.Close()
+    End Sub
+
+    <Fact>
     Public Sub 検索は画面の必須項目_種別の違い_列の不足で止まる()
         subDB再読込()
         Dim frm = Fnc起動()
