@@ -138,10 +138,8 @@ Public Class FrmMT0580_変更
         CntFP.mcntFPcolBColor(9) = gcolB削除
         CntFP.mcntFPcolFColor(9) = gcolF削除
 
-        ' Slot 5 is labelled F10, but pressing F5 is what passes 5 to the handler (see the key
-        ' mapping in KeyDown).
         CntFP.mcntFPintF_FUNC(5) = True
-        CntFP.mcntFPstrL_NAME(5) = "F10"
+        CntFP.mcntFPstrL_NAME(5) = "F5"
         CntFP.mcntFPstrB_NAME(5) = "初期化"
         CntFP.mcntFPcolBColor(5) = Color.LightGray
         CntFP.mcntFPcolFColor(5) = Color.Black
@@ -298,14 +296,14 @@ Public Class FrmMT0580_変更
             If gChkT(ii).Checked Then
                 ' A checked row with column 0 only gets a warning. It does not fail the check, and
                 ' it is left out of the duplicate test.
-                If CInt(gtxtC(ii).Text) = 0 Then
+                If CInt(Val(gtxtC(ii).Text)) = 0 Then
                     MsgBox(glblM(ii).Text & " 列 ０ は、無視されます。")
                     Continue For
                 End If
                 For jj = ii + 1 To intMax
                     ' Pairs are compared only when both rows are checked. A Cancel answer makes
                     ' the check fail. An OK answer keeps the duplicate and carries on.
-                    If ii <> jj AndAlso gChkT(jj).Checked AndAlso CInt(gtxtC(ii).Text) = CInt(gtxtC(jj).Text) Then
+                    If ii <> jj AndAlso gChkT(jj).Checked AndAlso CInt(Val(gtxtC(ii).Text)) = CInt(Val(gtxtC(jj).Text)) Then
                         Dim msg As MsgBoxResult = MsgBox(glblM(ii).Text & " と " & glblM(jj).Text & "が、同一列を参照しています。", MsgBoxStyle.OkCancel)
                         If msg = MsgBoxResult.Cancel Then
                             blnR = False
@@ -414,7 +412,7 @@ Public Class FrmMT0580_変更
         For ii = 2 To intMax
             jj = ii        '④店舗
             gudt項目Data(jj).intFlag = CInt(gChkT(ii).Checked) * -1
-            gudt項目Data(jj).intColam = CInt(gtxtC(ii).Text)
+            gudt項目Data(jj).intColam = CInt(Val(gtxtC(ii).Text))
             gudt項目Data(jj).intCheck = CInt(gchkM(ii).Checked) * -1
             ' gintMax_colam ends as the highest column among enabled rows only. For example,
             ' enabled columns 3, 7 and 5 with a disabled row at 12 give 7.
@@ -468,7 +466,7 @@ Public Class FrmMT0580_変更
         objCommDB.mstrCSV_Write_File_Name = "MT0580*.XML"
         ' This is the Like pattern that the chosen save file name must match. The file name itself
         ' is cleared and filled in by the dialog step.
-        objCommDB.mstrCSV_Write_Name = "MT0580*.XML"
+        objCommDB.mstrCSV_Write_Name = "MT0580_*.XML"
         objCommDB.mstrCSV_Write_File_Name = Nothing
 
         gobjWriteFD = New SaveFileDialog
@@ -700,7 +698,7 @@ Public Class FrmMT0580_変更
         data = data & gudt項目Data(intI).strName & ","
         data = data & Format(CInt(gChkT(intI).Checked) * -1, "0000") & ","
         ' The column is written as three digits, so 7 becomes "007".
-        data = data & Format(CInt(gtxtC(intI).Text), "000") & ","
+        data = data & Format(CInt(Val(gtxtC(intI).Text)), "000") & ","
         data = data & Format(CInt(gchkM(intI).Checked) * -1, "0000") & ","
         data = data & Format(gudt項目Data(intI).intNumeric, "0000") & ","
         data = data & Format(gudt項目Data(intI).intZero, "0000") & ","
@@ -725,8 +723,7 @@ Public Class FrmMT0580_変更
         objCommDB.mstrCSV_Read_Path = gstrAPL_PATH & "\INI"
         objCommDB.mstrCSV_Read_Title = Replace(Replace(gHeaderTitle, "　", ""), " ", "") & "_" & gstrPGMID & "_定義読込み"
         objCommDB.mstrCSV_Read_File_Name = "MT0580_" & "*.XML"
-        ' The read pattern requires "MT0580_", which is stricter than the save pattern
-        ' "MT0580*.XML". A file saved as "MT0580X.xml" is refused here.
+        ' The read pattern is the save pattern, so every saved definition can be read back.
         objCommDB.mstrCSV_Raed_Name = "MT0580_*.XML"
         objCommDB.mstrCSV_Raed_File_DateTime = Nothing
 

@@ -66,13 +66,14 @@ Public Class DefinitionTests
             Sub(d)
                 Assert.True(d.CntFP.mcntFPintF_FUNC(9) And d.CntFP.mcntFPintF_FUNC(8) And gtxtC(3).Enabled)
                 gtxtC(3).Text = "9"
+                gtxtC(4).Text = ""
                 subKey(d, Keys.F9)
                 Assert.True(File.Exists(strFile))
                 subKey(d, Keys.F3)
                 Assert.Equal("2", gtxtC(3).Text)
                 subKey(d, Keys.F8)
                 Assert.Equal("9", gtxtC(3).Text)
-                ' F5（F10 初期化）は全行を外して列 0 に、F3 で定義の値に戻る
+                ' F5（初期化）は全行を外して列 0 に、F3 で定義の値に戻る
                 subKey(d, Keys.F5)
                 Assert.All(gtxtC.Skip(2), Sub(c) Assert.Equal("0", c.Text))
                 Assert.All(gChkT.Skip(2), Sub(c) Assert.False(c.Checked))
@@ -82,7 +83,9 @@ Public Class DefinitionTests
             End Sub,
             DialogAnswerer.FileName(strFile), DialogAnswerer.FirstButton, DialogAnswerer.FirstButton, DialogAnswerer.FileName(strFile))
         Assert.Contains("を登録しました。", dlg.mlstMsg.Last())
-        Assert.Contains(",特売コード,0001,009,0001,", File.ReadAllText(strFile, System.Text.Encoding.GetEncoding("Shift_JIS")).Replace(" ", ""))
+        Dim strXml = File.ReadAllText(strFile, System.Text.Encoding.GetEncoding("Shift_JIS")).Replace(" ", "")
+        Assert.Contains(",特売コード,0001,009,0001,", strXml)
+        Assert.Contains(",開始日,0001,000,", strXml)
         frm.Close()
     End Sub
 
@@ -119,7 +122,7 @@ Public Class DefinitionTests
         Dim dlg = Fnc定義画面(frm, True,
             Sub(d)
                 gtxtC(3).Text = "1"
-                gtxtC(4).Text = "0"
+                gtxtC(4).Text = ""
                 subKey(d, Keys.F12)
                 blnOpen = d.Visible
                 subKey(d, Keys.F12)
@@ -149,10 +152,10 @@ Public Class DefinitionTests
                 Assert.Equal("9", gtxtC(3).Text)
                 subKey(d, Keys.F9)
             End Sub,
-            DialogAnswerer.FileName(strOther), DialogAnswerer.FirstButton, DialogAnswerer.FileName(Path.Combine(strDir, "abc.xml")))
+            DialogAnswerer.FileName(strOther), DialogAnswerer.FirstButton, DialogAnswerer.FileName(Path.Combine(strDir, "MT0580abc.xml")))
         Assert.Equal("商品ＣＳＶ取込定義ファイル以外 : other.xml が選択されました。", dlg.mlstMsg(0))
         Assert.Equal("商品ＣＳＶ取込定義ファイル以外が、選択されました。", strMsg)
-        Assert.Equal({"MT0580_abc.xml", "other.xml"}, Directory.GetFiles(strDir).Select(Function(s) Path.GetFileName(s)).OrderBy(Function(s) s))
+        Assert.Equal({"MT0580_MT0580abc.xml", "other.xml"}, Directory.GetFiles(strDir).Select(Function(s) Path.GetFileName(s)).OrderBy(Function(s) s))
         frm.Close()
     End Sub
 
