@@ -390,7 +390,7 @@ Partial Class mFrmMT0580
         Me.txt特売名.NnsMaxByte = 50
         Me.txt特売名.NnsMaxValue = CType(999, Decimal)
         Me.txt特売名.NnsMinValue = CType(1, Decimal)
-        Me.txt特売名.NnsMode = NnsTextBox.NnsTextBox.USE_MODE.数値_ｶﾝﾏ編集あり
+        Me.txt特売名.NnsMode = NnsTextBox.NnsTextBox.USE_MODE.文字
         Me.txt特売名.NnsMsg = ""
         Me.txt特売名.NnsNextFocus = True
         Me.txt特売名.NnsOnlyChar = ""

@@ -162,6 +162,7 @@ Public Class mFrmMT0580
 
 
         subXml_画面定義_Read()
+        If Me.IsDisposed Then Exit Sub
 
         CntHP.mcntHP_Init()
         CntFP.mcntFP_Init()
@@ -283,6 +284,7 @@ Public Class mFrmMT0580
         ' numeric.
         Do Until CLng(CntHP.mcntHP_NAME(8)) > 0
             subTANTO_Get(False)
+            CntHP.mcntHP_NAME(8) = Format(glngIni担当者, "####0")
         Loop
 
 
@@ -1009,7 +1011,7 @@ Public Class mFrmMT0580
         ' A store selection is required only when the store is not a CSV column. This check runs
         ' even when an earlier field has already failed.
         If gudt項目Data(2).intFlag = 0 Then
-            If gFrm店舗選択.mintTenpo_Max = 0 Then
+            If gintTenpo_max = 0 Then
                 MsgBox("対象店舗が設定されていません。")
                 blnFnc_KEY = False
             End If
@@ -1409,7 +1411,7 @@ Public Class mFrmMT0580
             gintNG_Co = gintNG_Co + 1
         End If
 
-        If k Mod 100 = 0 Then
+        If i Mod 100 = 0 Then
             lblOK_Co.Text = Format(gintOK_Co, "#,##0")
             lblNG_Co.Text = Format(gintNG_Co, "#,##0")
             lblOK_Co.Refresh()
@@ -2516,13 +2518,13 @@ Public Class mFrmMT0580
                     ' "change" is checked. With both unchecked, no detail row is written.
                     If gblnInsert = True Then
                         If gudtTOKBI(intI).mblnNew = True Then
-                            blnFnc_KEY = Fnc実行処理_TOKBI_Sub(intI)
+                            If Fnc実行処理_TOKBI_Sub(intI) = False Then Return False
                         End If
                     End If
 
                     If gblnUpdate = True Then
                         If gudtTOKBI(intI).mblnNew = False Then
-                            blnFnc_KEY = Fnc実行処理_TOKBI_Sub(intI)
+                            If Fnc実行処理_TOKBI_Sub(intI) = False Then Return False
                         End If
                     End If
                     If Int(gintTOKTR_Co Mod 100) = 0 Then
@@ -2736,6 +2738,7 @@ Public Class mFrmMT0580
 
         gFrm店舗選択.mstr名称 = "対象店舗自由"
         gFrm店舗選択.subProc_Ｇ全解除()
+        gintTenpo_max = 0
         btnTenpo.Enabled = True
 
         Fkey(1) = True

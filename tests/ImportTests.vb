@@ -63,7 +63,9 @@ Public Class ImportTests
         Next
         frm.sub画面初期化()
         frm.txt特売.Text = "200"
-        frm.txt特売名.Text = "冬の特売"
+        frm.txt特売名.Text = "1212"
+        ' 特売名称は文字の欄：離れても数値の編集（カンマ）はされない
+        GetType(Control).GetMethod("OnLeave", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(frm.txt特売名, {EventArgs.Empty})
         frm.Txt開始日付.Text = "2026/12/01"
         frm.Txt終了日付.Text = "20261224"
         frm.txt開始時間.Text = "0930"
@@ -73,7 +75,7 @@ Public Class ImportTests
         Assert.Equal("1", frm.lblOK_Co.Text)
         With gudtTOKBI(1)
             Assert.Equal({200, 20261201, 20261224, 93000, 200000}, {.mintCD, .mintSDate, .mintEDate, .mintSTime, .mintETime})
-            Assert.Equal("冬の特売", .mstrName)
+            Assert.Equal("1212", .mstrName)
         End With
         frm.Close()
     End Sub

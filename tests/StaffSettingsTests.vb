@@ -100,6 +100,14 @@ Public Class StaffSettingsTests
             "0,200,20261215,20261225,0900,2100,冬の特売,4901234567900,150,100,0,0,0"))
         Assert.Equal("2", frm.lblOK_Co.Text)
         Assert.Equal({1, 2}, gudtTOKBI.Skip(1).Select(Function(u) u.mintTENPO).ToArray())
+
+        ' F3 の中止で選択は消え、選び直すまで検索は止まる
+        subKey(frm, Keys.F3)
+        Using dlg As New DialogAnswerer()
+            subKey(frm, Keys.F11)
+            Assert.Equal({"対象店舗が設定されていません。"}, dlg.mlstMsg)
+            Assert.DoesNotContain("DialogForm", dlg.mlstForm)
+        End Using
         frm.Close()
     End Sub
 
