@@ -2518,15 +2518,16 @@ Public Class mFrmMT0580
                     ' "change" is checked. With both unchecked, no detail row is written.
                     If gblnInsert = True Then
                         If gudtTOKBI(intI).mblnNew = True Then
-                            If Fnc実行処理_TOKBI_Sub(intI) = False Then Return False
+                            blnFnc_KEY = Fnc実行処理_TOKBI_Sub(intI)
                         End If
                     End If
 
                     If gblnUpdate = True Then
                         If gudtTOKBI(intI).mblnNew = False Then
-                            If Fnc実行処理_TOKBI_Sub(intI) = False Then Return False
+                            blnFnc_KEY = Fnc実行処理_TOKBI_Sub(intI)
                         End If
                     End If
+                    If blnFnc_KEY = False Then Exit For
                     If Int(gintTOKTR_Co Mod 100) = 0 Then
                         lblTOKBI_Co.Text = Format(gintTOKTR_Co, "#,##0")
                         lblTOKBI_Co.Refresh()

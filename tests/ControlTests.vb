@@ -3,7 +3,7 @@ Imports System.Reflection
 
 Public Class ControlTests
 
-    Private Shared Sub subInvoke(ByVal ctl As Control, ByVal strName As String, ByVal e As EventArgs)
+    Public Shared Sub subInvoke(ByVal ctl As Control, ByVal strName As String, ByVal e As EventArgs)
         ctl.GetType().GetMethod(strName, BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(ctl, {e})
     End Sub
 

@@ -65,7 +65,7 @@ Public Class ImportTests
         frm.txt特売.Text = "200"
         frm.txt特売名.Text = "1212"
         ' 特売名称は文字の欄：離れても数値の編集（カンマ）はされない
-        GetType(Control).GetMethod("OnLeave", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(frm.txt特売名, {EventArgs.Empty})
+        ControlTests.subInvoke(frm.txt特売名, "OnLeave", EventArgs.Empty)
         frm.Txt開始日付.Text = "2026/12/01"
         frm.Txt終了日付.Text = "20261224"
         frm.txt開始時間.Text = "0930"
