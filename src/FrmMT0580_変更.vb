@@ -114,35 +114,35 @@ Public Class FrmMT0580_変更
 
         'F-Key
         CntFP.mcntFPintF_FUNC(0) = True
-        CntFP.mcntFPintF_FUNC(1) = True
-        CntFP.mcntFPstrL_NAME(1) = "F1"
-        CntFP.mcntFPstrB_NAME(1) = "戻る"
-        CntFP.mcntFPcolBColor(1) = Color.LightCoral
-        CntFP.mcntFPcolFColor(1) = Color.Black
+        CntFP.mcntFPintF_FUNC(C_F戻る) = True
+        CntFP.mcntFPstrL_NAME(C_F戻る) = "F1"
+        CntFP.mcntFPstrB_NAME(C_F戻る) = "戻る"
+        CntFP.mcntFPcolBColor(C_F戻る) = Color.LightCoral
+        CntFP.mcntFPcolFColor(C_F戻る) = Color.Black
 
-        CntFP.mcntFPintF_FUNC(3) = True
-        CntFP.mcntFPstrL_NAME(3) = "F3"
-        CntFP.mcntFPstrB_NAME(3) = "中止"
-        CntFP.mcntFPcolBColor(3) = Color.LightPink
-        CntFP.mcntFPcolFColor(3) = Color.Red
+        CntFP.mcntFPintF_FUNC(C_F中止) = True
+        CntFP.mcntFPstrL_NAME(C_F中止) = "F3"
+        CntFP.mcntFPstrB_NAME(C_F中止) = "中止"
+        CntFP.mcntFPcolBColor(C_F中止) = Color.LightPink
+        CntFP.mcntFPcolFColor(C_F中止) = Color.Red
 
-        CntFP.mcntFPintF_FUNC(8) = True
-        CntFP.mcntFPstrL_NAME(8) = "F8"
-        CntFP.mcntFPstrB_NAME(8) = "読込"
-        CntFP.mcntFPcolBColor(8) = gcolB新規
-        CntFP.mcntFPcolFColor(8) = gcolF新規
+        CntFP.mcntFPintF_FUNC(C_F読込) = True
+        CntFP.mcntFPstrL_NAME(C_F読込) = "F8"
+        CntFP.mcntFPstrB_NAME(C_F読込) = "読込"
+        CntFP.mcntFPcolBColor(C_F読込) = gcolB新規
+        CntFP.mcntFPcolFColor(C_F読込) = gcolF新規
 
-        CntFP.mcntFPintF_FUNC(9) = True
-        CntFP.mcntFPstrL_NAME(9) = "F9"
-        CntFP.mcntFPstrB_NAME(9) = "書出"
-        CntFP.mcntFPcolBColor(9) = gcolB削除
-        CntFP.mcntFPcolFColor(9) = gcolF削除
+        CntFP.mcntFPintF_FUNC(C_F書出) = True
+        CntFP.mcntFPstrL_NAME(C_F書出) = "F9"
+        CntFP.mcntFPstrB_NAME(C_F書出) = "書出"
+        CntFP.mcntFPcolBColor(C_F書出) = gcolB削除
+        CntFP.mcntFPcolFColor(C_F書出) = gcolF削除
 
-        CntFP.mcntFPintF_FUNC(5) = True
-        CntFP.mcntFPstrL_NAME(5) = "F5"
-        CntFP.mcntFPstrB_NAME(5) = "初期化"
-        CntFP.mcntFPcolBColor(5) = Color.LightGray
-        CntFP.mcntFPcolFColor(5) = Color.Black
+        CntFP.mcntFPintF_FUNC(C_F初期化) = True
+        CntFP.mcntFPstrL_NAME(C_F初期化) = "F5"
+        CntFP.mcntFPstrB_NAME(C_F初期化) = "初期化"
+        CntFP.mcntFPcolBColor(C_F初期化) = Color.LightGray
+        CntFP.mcntFPcolFColor(C_F初期化) = Color.Black
 
         CntFP.mcntFPintF_FUNC(C_F確定) = True
         CntFP.mcntFPstrL_NAME(C_F確定) = "F12"
@@ -171,9 +171,8 @@ Public Class FrmMT0580_変更
 
         'ファンクションキー
         If e.KeyCode >= System.Windows.Forms.Keys.F1 And e.KeyCode <= System.Windows.Forms.Keys.F12 Then
-            ' Keys.F1 is 112, so subtracting 111 turns F1 to F12 into slots 1 to 12. For example,
-            ' F12 (123) becomes slot 12.
-            CntFP.cntFkey_Down_Chk(CInt(e.KeyCode) - 111)
+            ' Subtracting Keys.F1 - 1 turns F1 to F12 into slots 1 to 12.
+            CntFP.cntFkey_Down_Chk(e.KeyCode - (System.Windows.Forms.Keys.F1 - 1))
             Exit Sub
         End If
         '上下カーソルキー
@@ -221,32 +220,32 @@ Public Class FrmMT0580_変更
         Dim blnR As Boolean
 
         Select Case e
-            Case 1
+            Case C_F戻る
                 'ファンクション
                 gblnSetFlag = False
 
                 Me.Close()
 
-            Case 3
+            Case C_F中止
                 'Ｆ3 中止
                 sub定義_Disp()
 
-            Case 8
+            Case C_F読込
                 'Ｆ8 読込
                 blnR = Fnc定義検索処理_Main()
                 Me.Refresh()
 
-            Case 9
+            Case C_F書出
                 'Ｆ9 書出
                 blnR = Fnc定義書出処理_Main()
                 Me.Refresh()
 
-            Case 5
+            Case C_F初期化
                 'Ｆ5 初期化
                 sub初期化_Disp()
                 Me.Refresh()
 
-            Case 12
+            Case C_F確定
                 'Ｆ12 確定
                 If Fnc設定_Check() Then
                     Sub確定処理()
