@@ -217,8 +217,6 @@ Public Class FrmMT0580_変更
 
 #Region "mcntfkey_Down"
     Private Sub CntFP_cntFkey_Down(ByVal e As Integer) Handles CntFP.cntFkey_Down
-        Dim blnR As Boolean
-
         Select Case e
             Case C_F戻る
                 'ファンクション
@@ -232,12 +230,12 @@ Public Class FrmMT0580_変更
 
             Case C_F読込
                 'Ｆ8 読込
-                blnR = Fnc定義検索処理_Main()
+                Fnc定義検索処理_Main()
                 Me.Refresh()
 
             Case C_F書出
                 'Ｆ9 書出
-                blnR = Fnc定義書出処理_Main()
+                Fnc定義書出処理_Main()
                 Me.Refresh()
 
             Case C_F初期化
@@ -272,9 +270,8 @@ Public Class FrmMT0580_変更
     ''' </summary>
     Private Sub sub初期化_Disp()
         Dim ii As Integer
-        Dim intMax As Integer = 14
 
-        For ii = 1 To intMax
+        For ii = 1 To mintMax
             gChkT(ii).Checked = False
             gtxtC(ii).Text = "0"
             gchkM(ii).Checked = False
@@ -287,11 +284,10 @@ Public Class FrmMT0580_変更
         Dim blnR As Boolean = True
         Dim ii As Integer
         Dim jj As Integer
-        Dim intMax As Integer = 14
 
         ' Row 1 starts at 2 because its label, check boxes and column box are all hidden. Index 0
         ' of gudt項目Data holds the title definition, not a column row.
-        For ii = 2 To intMax
+        For ii = 2 To mintMax
             If gChkT(ii).Checked Then
                 ' A checked row with column 0 only gets a warning. It does not fail the check, and
                 ' it is left out of the duplicate test.
@@ -299,14 +295,14 @@ Public Class FrmMT0580_変更
                     MsgBox(glblM(ii).Text & " 列 ０ は、無視されます。")
                     Continue For
                 End If
-                For jj = ii + 1 To intMax
+                For jj = ii + 1 To mintMax
                     ' Pairs are compared only when both rows are checked. A Cancel answer makes
                     ' the check fail. An OK answer keeps the duplicate and carries on.
                     If ii <> jj AndAlso gChkT(jj).Checked AndAlso CInt(Val(gtxtC(ii).Text)) = CInt(Val(gtxtC(jj).Text)) Then
                         Dim msg As MsgBoxResult = MsgBox(glblM(ii).Text & " と " & glblM(jj).Text & "が、同一列を参照しています。", MsgBoxStyle.OkCancel)
                         If msg = MsgBoxResult.Cancel Then
                             blnR = False
-                            ' Pushing both counters past intMax ends both loops after the current
+                            ' Pushing both counters past mintMax ends both loops after the current
                             ' pass, so the first Cancel stops all further checking.
                             ii = 9999
                             jj = 9999
@@ -350,7 +346,6 @@ Public Class FrmMT0580_変更
 
     Private Sub sub定義_Disp()
         Dim ii As Integer
-        Dim intMax As Integer = 14
 
 
         txtName.Text = gstrMT0580Title.Trim
@@ -370,7 +365,7 @@ Public Class FrmMT0580_変更
             ChkHeder.Enabled = True
         End If
 
-        For ii = 2 To intMax
+        For ii = 2 To mintMax
             glblM(ii).Text = gudt項目Data(ii).strName.Trim & " :"
             gChkT(ii).Checked = CBool(gudt項目Data(ii).intFlag)
             gtxtC(ii).Text = Format(gudt項目Data(ii).intColam, "#0")
@@ -394,9 +389,7 @@ Public Class FrmMT0580_変更
 
     Private Sub Sub確定処理()
         Dim ii As Integer
-        Dim jj As Integer
 
-        Dim intMax As Integer = 14
         ' This is reset first so the maximum is rebuilt from the current screen rather than
         ' carried over.
         gintMax_colam = 0
@@ -408,16 +401,15 @@ Public Class FrmMT0580_変更
         gstr種別 = txtSyubetu_Nm.Text.Trim
         gint2LineFlag = CInt(ChkHeder.Checked) * -1
 
-        For ii = 2 To intMax
-            jj = ii        '④店舗
-            gudt項目Data(jj).intFlag = CInt(gChkT(ii).Checked) * -1
-            gudt項目Data(jj).intColam = CInt(Val(gtxtC(ii).Text))
-            gudt項目Data(jj).intCheck = CInt(gchkM(ii).Checked) * -1
+        For ii = 2 To mintMax
+            gudt項目Data(ii).intFlag = CInt(gChkT(ii).Checked) * -1
+            gudt項目Data(ii).intColam = CInt(Val(gtxtC(ii).Text))
+            gudt項目Data(ii).intCheck = CInt(gchkM(ii).Checked) * -1
             ' gintMax_colam ends as the highest column among enabled rows only. For example,
             ' enabled columns 3, 7 and 5 with a disabled row at 12 give 7.
-            If gudt項目Data(jj).intFlag > 0 Then
-                If gudt項目Data(jj).intColam > gintMax_colam Then
-                    gintMax_colam = gudt項目Data(jj).intColam
+            If gudt項目Data(ii).intFlag > 0 Then
+                If gudt項目Data(ii).intColam > gintMax_colam Then
+                    gintMax_colam = gudt項目Data(ii).intColam
                 End If
             End If
 
@@ -450,7 +442,6 @@ Public Class FrmMT0580_変更
     ''
     Private Function Fnc定義書出処理_Main() As Boolean
 
-        Dim intR As Integer
         Dim blnR As Boolean
         Dim objCommDB As clsCommDB.mclsCommDB
         CntFP.mcntFPstrMsg = ""
@@ -519,7 +510,6 @@ Public Class FrmMT0580_変更
         Dim ii As Integer
         Dim intR As Integer = 0
 
-        Dim strF As String
         Dim strN As String
         Dim strP As String
 
@@ -541,9 +531,6 @@ Public Class FrmMT0580_変更
 
             If .ShowDialog = Windows.Forms.DialogResult.OK Then
                 'OK
-                '避けてるタイトル名
-                strF = System.IO.Path.GetFileNameWithoutExtension(.FileName)
-
                 If gobjCommDB.mstrCSV_Write_Name = Nothing Then
                     Exit Function
                 End If
@@ -602,15 +589,8 @@ Public Class FrmMT0580_変更
     End Function
 
     Private Sub SubXml書出し_Set()
-        Dim strName As String
-        Dim strData As String
-
-        Dim intLine As Integer
         Dim strWk As String
         Dim strW1 As String
-        Dim strW2 As String
-
-        intLine = 74
 
         ' The text is padded so it has at least 50 bytes before Fnc文字列 cuts it. For example, "ABC"
         ' plus 50 spaces is 53 bytes, cut to 50.
@@ -652,12 +632,9 @@ Public Class FrmMT0580_変更
     End Sub
 
     Private Function Fnc文字列(ByVal strdata As String, ByVal intI As Integer) As String
-        Dim intByte As Integer
         Dim getdata As String = ""
 
         Dim encoding As System.Text.Encoding = System.Text.Encoding.GetEncoding("shift_jis")
-
-        intByte = encoding.GetByteCount(strdata)
 
         Dim bytes = encoding.GetBytes(strdata)
         ' This takes exactly the first intI Shift_JIS bytes, so the input must already be at least
@@ -711,7 +688,6 @@ Public Class FrmMT0580_変更
 #Region "calc再計算処理"
     Private Function Fnc定義検索処理_Main() As Boolean
 
-        Dim intR As Integer
         Dim blnR As Boolean
         Dim objCommDB As clsCommDB.mclsCommDB
         CntFP.mcntFPstrMsg = ""
@@ -777,7 +753,6 @@ Public Class FrmMT0580_変更
         Dim ii As Integer
         Dim intR As Integer = 0
 
-        Dim strF As String
         Dim strN As String
 
         With gobjReadFD
@@ -798,9 +773,6 @@ Public Class FrmMT0580_変更
 
             If .ShowDialog = Windows.Forms.DialogResult.OK Then
                 'OK
-                '避けてるタイトル名
-                strF = System.IO.Path.GetFileNameWithoutExtension(.FileName)
-
                 If gobjCommDB.mstrCSV_Raed_Name = Nothing Then
                     Exit Function
                 End If
@@ -874,12 +846,8 @@ Public Class FrmMT0580_変更
     Public Sub subXml_to_項目Data()
         Dim mstrdata() As String
 
-        Dim ii As Integer              '汎用
-        Dim jj As Integer              '汎用
-
-        Dim intMax As Integer = 14
         ' Index 0 stores the row count, 14.
-        gudt項目Data(0).intColam = intMax
+        gudt項目Data(0).intColam = mintMax
 
         mstrdata = Split(mXml画面定義.Xml名称, ",")
         gstrMT0580Title = mstrdata(1).Trim
@@ -941,21 +909,18 @@ Public Class FrmMT0580_変更
     End Sub
 
     Private Sub sub各項目定義変換処理(ByVal strData() As String, ByVal intI As Integer)
-        Dim jj As Integer               '汎用
-
-        jj = intI
-        gudt項目Data(jj).strName = strData(1).Trim      'Dim項目数
-        gudt項目Data(jj).intFlag = CInt(strData(2))       'Dim初期画面
+        gudt項目Data(intI).strName = strData(1).Trim      'Dim項目数
+        gudt項目Data(intI).intFlag = CInt(strData(2))       'Dim初期画面
         ' gobjSyohn.mbln有効 mirrors each row's enabled flag at the same index.
-        gobjSyohn.mbln有効(intI) = CBool(gudt項目Data(jj).intFlag)
-        gudt項目Data(jj).intColam = CInt(strData(3))     '項目番号
-        gudt項目Data(jj).intCheck = CInt(strData(4))       'Dim削除可能
-        gudt項目Data(jj).intNumeric = CInt(strData(5))   '数値項目
-        gudt項目Data(jj).intZero = CInt(strData(6))       'Dimゼロサプレス
-        gudt項目Data(jj).intByte = CInt(strData(7))       'Dimbyte
-        If gudt項目Data(jj).intFlag > 0 Then
-            If gudt項目Data(jj).intColam > gintMax_colam Then
-                gintMax_colam = gudt項目Data(jj).intColam
+        gobjSyohn.mbln有効(intI) = CBool(gudt項目Data(intI).intFlag)
+        gudt項目Data(intI).intColam = CInt(strData(3))     '項目番号
+        gudt項目Data(intI).intCheck = CInt(strData(4))       'Dim削除可能
+        gudt項目Data(intI).intNumeric = CInt(strData(5))   '数値項目
+        gudt項目Data(intI).intZero = CInt(strData(6))       'Dimゼロサプレス
+        gudt項目Data(intI).intByte = CInt(strData(7))       'Dimbyte
+        If gudt項目Data(intI).intFlag > 0 Then
+            If gudt項目Data(intI).intColam > gintMax_colam Then
+                gintMax_colam = gudt項目Data(intI).intColam
             End If
         End If
 
@@ -970,40 +935,36 @@ Public Class FrmMT0580_変更
     ''' The row must have at least 31 comma fields, because fields 1 to 30 are read.
     ''' </summary>
     Private Sub sub帳票ヘッダー項目定義変換処理(ByVal strData() As String, ByVal intI As Integer)
-        Dim jj As Integer               '汎用
-
-        jj = intI
-
-        gudt帳票ヘッダー項目Data(jj).mstrHeaderNm1 = strData(1)
-        gudt帳票ヘッダー項目Data(jj).mstrHeaderNm2 = strData(2)
-        gudt帳票ヘッダー項目Data(jj).mstrHeaderNm3 = strData(3)
-        gudt帳票ヘッダー項目Data(jj).mstrHeaderNm4 = strData(4)
-        gudt帳票ヘッダー項目Data(jj).mstrHeaderNm5 = strData(5)
-        gudt帳票ヘッダー項目Data(jj).mstrHeaderNm6 = strData(6)
-        gudt帳票ヘッダー項目Data(jj).mstrHeaderNm7 = strData(7)
-        gudt帳票ヘッダー項目Data(jj).mstrHeaderNm8 = strData(8)
-        gudt帳票ヘッダー項目Data(jj).mstrHeaderNm9 = strData(9)
-        gudt帳票ヘッダー項目Data(jj).mstrHeaderNm10 = strData(10)
-        gudt帳票ヘッダー項目Data(jj).mstrHeaderNm11 = strData(11)
-        gudt帳票ヘッダー項目Data(jj).mstrHeaderNm12 = strData(12)
-        gudt帳票ヘッダー項目Data(jj).mstrHeaderNm13 = strData(13)
-        gudt帳票ヘッダー項目Data(jj).mstrHeaderNm14 = strData(14)
-        gudt帳票ヘッダー項目Data(jj).mstrHeaderNm15 = strData(15)
-        gudt帳票ヘッダー項目Data(jj).mstrHeaderNm16 = strData(16)
-        gudt帳票ヘッダー項目Data(jj).mstrHeaderNm17 = strData(17)
-        gudt帳票ヘッダー項目Data(jj).mstrHeaderNm18 = strData(18)
-        gudt帳票ヘッダー項目Data(jj).mstrHeaderNm19 = strData(19)
-        gudt帳票ヘッダー項目Data(jj).mstrHeaderNm20 = strData(20)
-        gudt帳票ヘッダー項目Data(jj).mstrHeaderNm21 = strData(21)
-        gudt帳票ヘッダー項目Data(jj).mstrHeaderNm22 = strData(22)
-        gudt帳票ヘッダー項目Data(jj).mstrHeaderNm23 = strData(23)
-        gudt帳票ヘッダー項目Data(jj).mstrHeaderNm24 = strData(24)
-        gudt帳票ヘッダー項目Data(jj).mstrHeaderNm25 = strData(25)
-        gudt帳票ヘッダー項目Data(jj).mstrHeaderNm26 = strData(26)
-        gudt帳票ヘッダー項目Data(jj).mstrHeaderNm27 = strData(27)
-        gudt帳票ヘッダー項目Data(jj).mstrHeaderNm28 = strData(28)
-        gudt帳票ヘッダー項目Data(jj).mstrHeaderNm29 = strData(29)
-        gudt帳票ヘッダー項目Data(jj).mstrHeaderNm30 = strData(30)
+        gudt帳票ヘッダー項目Data(intI).mstrHeaderNm1 = strData(1)
+        gudt帳票ヘッダー項目Data(intI).mstrHeaderNm2 = strData(2)
+        gudt帳票ヘッダー項目Data(intI).mstrHeaderNm3 = strData(3)
+        gudt帳票ヘッダー項目Data(intI).mstrHeaderNm4 = strData(4)
+        gudt帳票ヘッダー項目Data(intI).mstrHeaderNm5 = strData(5)
+        gudt帳票ヘッダー項目Data(intI).mstrHeaderNm6 = strData(6)
+        gudt帳票ヘッダー項目Data(intI).mstrHeaderNm7 = strData(7)
+        gudt帳票ヘッダー項目Data(intI).mstrHeaderNm8 = strData(8)
+        gudt帳票ヘッダー項目Data(intI).mstrHeaderNm9 = strData(9)
+        gudt帳票ヘッダー項目Data(intI).mstrHeaderNm10 = strData(10)
+        gudt帳票ヘッダー項目Data(intI).mstrHeaderNm11 = strData(11)
+        gudt帳票ヘッダー項目Data(intI).mstrHeaderNm12 = strData(12)
+        gudt帳票ヘッダー項目Data(intI).mstrHeaderNm13 = strData(13)
+        gudt帳票ヘッダー項目Data(intI).mstrHeaderNm14 = strData(14)
+        gudt帳票ヘッダー項目Data(intI).mstrHeaderNm15 = strData(15)
+        gudt帳票ヘッダー項目Data(intI).mstrHeaderNm16 = strData(16)
+        gudt帳票ヘッダー項目Data(intI).mstrHeaderNm17 = strData(17)
+        gudt帳票ヘッダー項目Data(intI).mstrHeaderNm18 = strData(18)
+        gudt帳票ヘッダー項目Data(intI).mstrHeaderNm19 = strData(19)
+        gudt帳票ヘッダー項目Data(intI).mstrHeaderNm20 = strData(20)
+        gudt帳票ヘッダー項目Data(intI).mstrHeaderNm21 = strData(21)
+        gudt帳票ヘッダー項目Data(intI).mstrHeaderNm22 = strData(22)
+        gudt帳票ヘッダー項目Data(intI).mstrHeaderNm23 = strData(23)
+        gudt帳票ヘッダー項目Data(intI).mstrHeaderNm24 = strData(24)
+        gudt帳票ヘッダー項目Data(intI).mstrHeaderNm25 = strData(25)
+        gudt帳票ヘッダー項目Data(intI).mstrHeaderNm26 = strData(26)
+        gudt帳票ヘッダー項目Data(intI).mstrHeaderNm27 = strData(27)
+        gudt帳票ヘッダー項目Data(intI).mstrHeaderNm28 = strData(28)
+        gudt帳票ヘッダー項目Data(intI).mstrHeaderNm29 = strData(29)
+        gudt帳票ヘッダー項目Data(intI).mstrHeaderNm30 = strData(30)
 
     End Sub
 
