@@ -1,7 +1,7 @@
 Public Class RptMT0580_Out
 
     Private mintI As Integer = 0
-    Private i As Integer = 1        'Detailカウンタ
+    Private mintDetailCnt As Integer = 1        'Detailカウンタ
 
     '********************************************************************************
     '   DrawLine用メンバ
@@ -55,7 +55,7 @@ Public Class RptMT0580_Out
         Me.Fields.Add("ERR")
 
         ' Overrides the initial value of 1, so the first row that is formatted gets WhiteSmoke.
-        i = 0
+        mintDetailCnt = 0
 
         mintPage = 0                  'ページ初期化
 
@@ -77,9 +77,7 @@ Public Class RptMT0580_Out
     End Sub
 
 
-    Private Sub RptMT0580_Out2_FetchData(ByVal sender As Object, ByVal eArgs As DataDynamics.ActiveReports.ActiveReport.FetchEventArgs) Handles Me.FetchData
-
-        Dim intWork2 As Integer
+    Private Sub RptMT0580_Out_FetchData(ByVal sender As Object, ByVal eArgs As DataDynamics.ActiveReports.ActiveReport.FetchEventArgs) Handles Me.FetchData
 
         ' Ends the data once every element of gudtTOKBI has been fetched. The count was read at
         ' construction, so the array must be filled before the report is created.
@@ -88,33 +86,31 @@ Public Class RptMT0580_Out
             Exit Sub
         End If
 
-        intWork2 = mintI
-
         'データ行数が1件以上で、空行でない場合
-        If mintI = 0 Or gudtTOKBI(intWork2).mintERR = 0 Then
+        If mintI = 0 Or gudtTOKBI(mintI).mintERR = 0 Then
             ' Element 0 is never printed, and neither is any row whose mintERR is 0. Or does not
             ' short-circuit, so gudtTOKBI(0).mintERR is still read.
             Me.Detail.Visible = False
         Else
 
             Me.Detail.Visible = True
-            Me.Fields("LINE").Value = Format(gudtTOKBI(intWork2).mintCSVLine, "#0")        '行数
-            Me.Fields("TENPO").Value = Format(gudtTOKBI(intWork2).mintTENPO, "#0")        '店舗
-            Me.Fields("CD").Value = Format(gudtTOKBI(intWork2).mintCD, "#0")
-            Me.Fields("SDATE").Value = Format(gudtTOKBI(intWork2).mintSDate, "0000/00/00")
-            Me.Fields("EDATE").Value = Format(gudtTOKBI(intWork2).mintEDate, "0000/00/00")
+            Me.Fields("LINE").Value = Format(gudtTOKBI(mintI).mintCSVLine, "#0")        '行数
+            Me.Fields("TENPO").Value = Format(gudtTOKBI(mintI).mintTENPO, "#0")        '店舗
+            Me.Fields("CD").Value = Format(gudtTOKBI(mintI).mintCD, "#0")
+            Me.Fields("SDATE").Value = Format(gudtTOKBI(mintI).mintSDate, "0000/00/00")
+            Me.Fields("EDATE").Value = Format(gudtTOKBI(mintI).mintEDate, "0000/00/00")
             ' The times are held as hhmmss; the seconds are dropped, for example 93000 becomes
             ' "09:30". The dates use the same idea with an eight-digit value.
-            Me.Fields("STIME").Value = Format(gudtTOKBI(intWork2).mintSTime \ 100, "00:00")
-            Me.Fields("ETIME").Value = Format(gudtTOKBI(intWork2).mintETime \ 100, "00:00")
-            Me.Fields("JAN").Value = Format(gudtTOKBI(intWork2).mlngJAN, "#0")
-            Me.Fields("NM").Value = gudtTOKBI(intWork2).mstrName
-            Me.Fields("UKIN").Value = Format(gudtTOKBI(intWork2).mdecUkin, "#,##0")
-            Me.Fields("DKIN").Value = Format(gudtTOKBI(intWork2).mdecDkin, "#,##0")
-            Me.Fields("MIX").Value = Format(gudtTOKBI(intWork2).mintMix, "#0")                        'MIX
-            Me.Fields("TAISYO").Value = Format(gudtTOKBI(intWork2).mintTAISYO, "#0")
-            Me.Fields("DELETE").Value = Format(gudtTOKBI(intWork2).mintDelete, "#0")
-            Me.Fields("ERR").Value = gudtTOKBI(intWork2).mstrErr
+            Me.Fields("STIME").Value = Format(gudtTOKBI(mintI).mintSTime \ 100, "00:00")
+            Me.Fields("ETIME").Value = Format(gudtTOKBI(mintI).mintETime \ 100, "00:00")
+            Me.Fields("JAN").Value = Format(gudtTOKBI(mintI).mlngJAN, "#0")
+            Me.Fields("NM").Value = gudtTOKBI(mintI).mstrName
+            Me.Fields("UKIN").Value = Format(gudtTOKBI(mintI).mdecUkin, "#,##0")
+            Me.Fields("DKIN").Value = Format(gudtTOKBI(mintI).mdecDkin, "#,##0")
+            Me.Fields("MIX").Value = Format(gudtTOKBI(mintI).mintMix, "#0")                        'MIX
+            Me.Fields("TAISYO").Value = Format(gudtTOKBI(mintI).mintTAISYO, "#0")
+            Me.Fields("DELETE").Value = Format(gudtTOKBI(mintI).mintDelete, "#0")
+            Me.Fields("ERR").Value = gudtTOKBI(mintI).mstrErr
 
         End If
 
@@ -134,17 +130,17 @@ Public Class RptMT0580_Out
         Me.Detail.AddBookmark("CSV_ROW : " + Format(CInt(lblLine.Text), "#0") + "\店舗 : " + Format(CInt(lblTenpo.Text), "#0") + "\商品 : " + Format(CLng(lblJAN.Text), "#0"))
         '**** "偶数・奇数行ごとの背景色の設定" ****
 
-        If i Mod 2 = 0 Then
+        If mintDetailCnt Mod 2 = 0 Then
             Me.Detail.BackColor = System.Drawing.Color.WhiteSmoke
         Else
             Me.Detail.BackColor = System.Drawing.Color.White
         End If
-        i = i + 1
+        mintDetailCnt = mintDetailCnt + 1
 
     End Sub
 
     Private Sub SubHead_set()
-        ' This local i hides the Detail counter field. Only header entry 0 is used.
+        ' Only header entry 0 is used.
         Dim i As Integer
 
         i = 0
