@@ -148,7 +148,7 @@ Public Module ModMT0580_Main
     '   取込処理
     '********************************************************************************
     Public gstrCSV_File_Name As String
-    Public gstrCSV_File_Co As Integer
+    Public gintCSV_File_Co As Integer
     Public gudtTOKBI() As udtTOKBI
     Public gintLine As Integer
     Public gintCSVLine As Integer

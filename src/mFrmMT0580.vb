@@ -435,7 +435,7 @@ Public Class mFrmMT0580
                 If FncCSV検索処理() = True Then
 
                     txtCSV_File.Text = gstrCSV_File_Name
-                    lblRead_Co.Text = Format(gstrCSV_File_Co, "#,##0")
+                    lblRead_Co.Text = Format(gintCSV_File_Co, "#,##0")
 
                     Fkey(1) = True
                     Fkey(3) = True
@@ -1099,7 +1099,7 @@ Public Class mFrmMT0580
         ' definition uses Shift_JIS explicitly.
         Dim objCSV_Stream As New StreamReader(strFile, System.Text.Encoding.Default)
         Dim i As Integer
-        Dim strTitle As String
+        Dim strLine As String
         Dim strFileData() As String
 
         FncCSV_File_Cheak = True
@@ -1108,11 +1108,11 @@ Public Class mFrmMT0580
 
             i = i + 1
 
-            strTitle = objCSV_Stream.ReadLine
+            strLine = objCSV_Stream.ReadLine
 
             ' Fields are split on every comma. Quotes are not honoured, so a quoted comma shifts
             ' the columns that follow it.
-            strFileData = Split(strTitle, ",")
+            strFileData = Split(strLine, ",")
 
             If gint1LineFlag > 0 And i = 1 And gstr種別 <> "" Then
                 If strFileData(0).Trim = gstr種別.Trim Then
@@ -1186,7 +1186,7 @@ Public Class mFrmMT0580
                 MsgBox("有効なデーターがありません。")
                 FncCSV_File_Cheak = False
             Else
-                gstrCSV_File_Co = i
+                gintCSV_File_Co = i
             End If
 
 
@@ -1216,7 +1216,7 @@ Public Class mFrmMT0580
 
         Dim i As Integer
 
-        Dim strTitle As String
+        Dim strLine As String
         Dim strFileData() As String
 
         Dim intNo As Integer
@@ -1247,8 +1247,8 @@ Public Class mFrmMT0580
         Do While objCSV_Stream.Peek <> -1
 
 
-            strTitle = objCSV_Stream.ReadLine
-            strFileData = Split(strTitle, ",")
+            strLine = objCSV_Stream.ReadLine
+            strFileData = Split(strLine, ",")
 
             i = i + 1
             gintCSVLine = i
@@ -1259,7 +1259,7 @@ Public Class mFrmMT0580
                 Else
                     intNo = intNo + 1
 
-                    If FncCSV_Data_処理(strTitle) = False Then
+                    If FncCSV_Data_処理(strLine) = False Then
                         FncCSV読込処理_Go = False
                         Exit Do
 
@@ -1274,7 +1274,7 @@ Public Class mFrmMT0580
                 Else
                     intNo = intNo + 1
 
-                    If FncCSV_Data_処理(strTitle) = False Then
+                    If FncCSV_Data_処理(strLine) = False Then
                         FncCSV読込処理_Go = False
                         Exit Do
 
@@ -1286,7 +1286,7 @@ Public Class mFrmMT0580
             If i > 2 Then
                 intNo = intNo + 1
 
-                If FncCSV_Data_処理(strTitle) = False Then
+                If FncCSV_Data_処理(strLine) = False Then
                     FncCSV読込処理_Go = False
                     Exit Do
 
@@ -1355,7 +1355,7 @@ Public Class mFrmMT0580
         If gudt項目Data(4).intFlag = 0 Then gudtTOKBI(i).mintSDate = CInt(Replace(Txt開始日付.Text, "/", ""))
         If gudt項目Data(5).intFlag = 0 Then gudtTOKBI(i).mintEDate = CInt(Replace(Txt終了日付.Text, "/", ""))
         ' Screen times are hhmm, and multiplying by 100 stores them as hhmmss to match the CSV
-        ' path in FncFncCSV_Data_Set. For example, "12:30" gives 1230, which becomes 123000.
+        ' path in FncCSV_Data_Set. For example, "12:30" gives 1230, which becomes 123000.
         If gudt項目Data(6).intFlag = 0 Then gudtTOKBI(i).mintSTime = CInt(Replace(txt開始時間.Text, ":", "")) * 100
         If gudt項目Data(7).intFlag = 0 Then gudtTOKBI(i).mintETime = CInt(Replace(txt終了時間.Text, ":", "")) * 100
 
@@ -1440,29 +1440,29 @@ Public Class mFrmMT0580
         ' (N) not numeric, (Z) zero, (B) too long. The row still goes to the NG count. The checks
         ' run in the order empty, numeric, zero, length, and only the first failure is recorded.
         If strData = Nothing Then
-            Call FncFncCSV_Data_Set(intLine, 90, "1")
-            Call FncFncCSV_Data_Set(intLine, 91, strColam & "(No)")
+            Call FncCSV_Data_Set(intLine, 90, "1")
+            Call FncCSV_Data_Set(intLine, 91, strColam & "(No)")
 
         ElseIf FncNumeric_check(strData, intNumeric) = True Then
             If FncZero_check(strData, intZero, intNumeric) = True Then
                 If FncByte_check(strData, intByte, intNumeric) = True Then
-                    Call FncFncCSV_Data_Set(intLine, intXml, strData)
+                    Call FncCSV_Data_Set(intLine, intXml, strData)
 
                 Else
-                    Call FncFncCSV_Data_Set(intLine, 90, "1")
-                    Call FncFncCSV_Data_Set(intLine, 91, strColam & "(B)")
+                    Call FncCSV_Data_Set(intLine, 90, "1")
+                    Call FncCSV_Data_Set(intLine, 91, strColam & "(B)")
 
                 End If
 
             Else
-                Call FncFncCSV_Data_Set(intLine, 90, "1")
-                Call FncFncCSV_Data_Set(intLine, 91, strColam & "(Z)")
+                Call FncCSV_Data_Set(intLine, 90, "1")
+                Call FncCSV_Data_Set(intLine, 91, strColam & "(Z)")
 
             End If
 
         Else
-            Call FncFncCSV_Data_Set(intLine, 90, "1")
-            Call FncFncCSV_Data_Set(intLine, 91, strColam & "(N)")
+            Call FncCSV_Data_Set(intLine, 90, "1")
+            Call FncCSV_Data_Set(intLine, 91, strColam & "(N)")
         End If
 
         FncCSV_Data_Check_Main = blnResult
@@ -1539,7 +1539,7 @@ Public Class mFrmMT0580
 
     End Function
 
-    Private Function FncFncCSV_Data_Set(ByVal intLine As Integer, ByVal intXml As Integer, ByVal strData As String) As Boolean
+    Private Function FncCSV_Data_Set(ByVal intLine As Integer, ByVal intXml As Integer, ByVal strData As String) As Boolean
         Dim blnResult As Boolean
         Dim strColam As String
         Dim intCheck As Integer
@@ -1701,7 +1701,7 @@ Public Class mFrmMT0580
             End Select
         End With
 
-        FncFncCSV_Data_Set = blnResult
+        FncCSV_Data_Set = blnResult
 
     End Function
 
@@ -2096,7 +2096,7 @@ Public Class mFrmMT0580
 
     Private Sub btnTenpo_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnTenpo.Click
         Dim intI As Integer
-        Dim strSedei As String
+        Dim strTenpoNM As String
 
 
         With gFrm店舗選択
@@ -2113,14 +2113,14 @@ Public Class mFrmMT0580
             .ShowDialog()
 
             If .mblnOutFlag = True Then
-                strSedei = ""
+                strTenpoNM = ""
                 For intI = 0 To .mintTenpo_Max - 1
                     If .mudtTENPO_SET(intI).blnTSEL = True Then
-                        strSedei = strSedei & .mudtTENPO_SET(intI).strTNM.Trim & ","
+                        strTenpoNM = strTenpoNM & .mudtTENPO_SET(intI).strTNM.Trim & ","
                     End If
                 Next
 
-                lblTenpoNM.Text = strSedei
+                lblTenpoNM.Text = strTenpoNM
 
             End If
 
@@ -2191,7 +2191,7 @@ Public Class mFrmMT0580
 
     End Sub
 
-    Private Function FncTOKBI_Check(ByVal gintLine As Integer) As Boolean
+    Private Function FncTOKBI_Check(ByVal intLine As Integer) As Boolean
         Dim row As DataRow
         Dim objkey(1) As Object
 
@@ -2200,8 +2200,8 @@ Public Class mFrmMT0580
 
         FncTOKBI_Check = True
 
-        objkey(0) = gudtTOKBI(gintLine).mintTENPO
-        objkey(1) = gudtTOKBI(gintLine).mintCD
+        objkey(0) = gudtTOKBI(intLine).mintTENPO
+        objkey(1) = gudtTOKBI(intLine).mintCD
 
         ' Rows are looked up by store and code. The table holds the database header rows plus the
         ' headers added earlier in this same import.
@@ -2210,17 +2210,17 @@ Public Class mFrmMT0580
         ' The first error-free row for a new store and code pair creates the header with NEW = 1.
         ' Later rows of that pair are then compared against the first row's dates and times.
         If row Is Nothing Then
-            If gudtTOKBI(gintLine).mintERR = 0 Then
+            If gudtTOKBI(intLine).mintERR = 0 Then
 
                 rowNew = gdtbTOKNM.NewRow()
-                rowNew("TENPO") = gudtTOKBI(gintLine).mintTENPO
-                rowNew("CD") = gudtTOKBI(gintLine).mintCD
+                rowNew("TENPO") = gudtTOKBI(intLine).mintTENPO
+                rowNew("CD") = gudtTOKBI(intLine).mintCD
 
-                rowNew("NM") = gudtTOKBI(gintLine).mstrName
-                rowNew("SDATE") = gudtTOKBI(gintLine).mintSDate
-                rowNew("EDATE") = gudtTOKBI(gintLine).mintEDate
-                rowNew("STIME") = gudtTOKBI(gintLine).mintSTime
-                rowNew("ETIME") = gudtTOKBI(gintLine).mintETime
+                rowNew("NM") = gudtTOKBI(intLine).mstrName
+                rowNew("SDATE") = gudtTOKBI(intLine).mintSDate
+                rowNew("EDATE") = gudtTOKBI(intLine).mintEDate
+                rowNew("STIME") = gudtTOKBI(intLine).mintSTime
+                rowNew("ETIME") = gudtTOKBI(intLine).mintETime
                 rowNew("NEW") = 1
                 gdtbTOKNM.Rows.Add(rowNew)
 
@@ -2230,34 +2230,34 @@ Public Class mFrmMT0580
 
             ' An existing header's name always wins over the name in the row. This is not reported
             ' as an error.
-            If gudtTOKBI(gintLine).mstrName <> CStr(row("NM")) Then
-                gudtTOKBI(gintLine).mstrName = row("NM")
+            If gudtTOKBI(intLine).mstrName <> CStr(row("NM")) Then
+                gudtTOKBI(intLine).mstrName = row("NM")
 
             End If
 
             ' Only the first differing field among start date, end date, start time and end time
             ' is reported, because these are chained ElseIf tests.
-            If CInt(row("SDATE")) <> gudtTOKBI(gintLine).mintSDate Then
-                gudtTOKBI(gintLine).mintERR = 1
-                gudtTOKBI(gintLine).mstrErr = gudtTOKBI(gintLine).mstrErr & _
-                                               ",差異開始日付(" & gudtTOKBI(gintLine).mintSDate & ")"
-            ElseIf CInt(row("EDATE")) <> gudtTOKBI(gintLine).mintEDate Then
-                gudtTOKBI(gintLine).mintERR = 1
-                gudtTOKBI(gintLine).mstrErr = gudtTOKBI(gintLine).mstrErr & _
-                                               ",差異終了日付(" & gudtTOKBI(gintLine).mintEDate & ")"
-            ElseIf CInt(row("STIME")) <> gudtTOKBI(gintLine).mintSTime Then
-                gudtTOKBI(gintLine).mintERR = 1
-                gudtTOKBI(gintLine).mstrErr = gudtTOKBI(gintLine).mstrErr & _
-                                               ",差異開始時間(" & gudtTOKBI(gintLine).mintSTime & ")"
-            ElseIf CInt(row("ETIME")) <> gudtTOKBI(gintLine).mintETime Then
-                gudtTOKBI(gintLine).mintERR = 1
-                gudtTOKBI(gintLine).mstrErr = gudtTOKBI(gintLine).mstrErr & _
-                                               ",差異終了時間(" & gudtTOKBI(gintLine).mintETime & ")"
+            If CInt(row("SDATE")) <> gudtTOKBI(intLine).mintSDate Then
+                gudtTOKBI(intLine).mintERR = 1
+                gudtTOKBI(intLine).mstrErr = gudtTOKBI(intLine).mstrErr & _
+                                               ",差異開始日付(" & gudtTOKBI(intLine).mintSDate & ")"
+            ElseIf CInt(row("EDATE")) <> gudtTOKBI(intLine).mintEDate Then
+                gudtTOKBI(intLine).mintERR = 1
+                gudtTOKBI(intLine).mstrErr = gudtTOKBI(intLine).mstrErr & _
+                                               ",差異終了日付(" & gudtTOKBI(intLine).mintEDate & ")"
+            ElseIf CInt(row("STIME")) <> gudtTOKBI(intLine).mintSTime Then
+                gudtTOKBI(intLine).mintERR = 1
+                gudtTOKBI(intLine).mstrErr = gudtTOKBI(intLine).mstrErr & _
+                                               ",差異開始時間(" & gudtTOKBI(intLine).mintSTime & ")"
+            ElseIf CInt(row("ETIME")) <> gudtTOKBI(intLine).mintETime Then
+                gudtTOKBI(intLine).mintERR = 1
+                gudtTOKBI(intLine).mstrErr = gudtTOKBI(intLine).mstrErr & _
+                                               ",差異終了時間(" & gudtTOKBI(intLine).mintETime & ")"
             End If
 
         End If
 
-        If gudtTOKBI(gintLine).mintERR = 0 Then
+        If gudtTOKBI(intLine).mintERR = 0 Then
         Else
             FncTOKBI_Check = False
         End If
