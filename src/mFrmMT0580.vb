@@ -445,7 +445,6 @@ Public Class mFrmMT0580
                     Fkey(8) = False
                     Fkey(9) = False
                     Fkey(10) = True
-                    Fkey(9) = False
                     Fkey(11) = False
                     Fkey(12) = False
                     Fkey(13) = False
@@ -713,7 +712,6 @@ Public Class mFrmMT0580
     End Sub
 
     Private Sub subＣＳＶ書出処理()
-        Dim strFile As String
         Dim intRTN As Integer
 
 
@@ -747,7 +745,6 @@ Public Class mFrmMT0580
 
         gobjCommDB.pfcCSV_Write_Main()
 
-        strFile = gobjCommDB.mstrCSV_Write_File_Name
         intRTN = gobjCommDB.mintCSV_Write_Status
 
         If intRTN = 0 Then
@@ -1217,7 +1214,6 @@ Public Class mFrmMT0580
         Dim i As Integer
 
         Dim strLine As String
-        Dim strFileData() As String
 
         Dim intNo As Integer
 
@@ -1248,7 +1244,6 @@ Public Class mFrmMT0580
 
 
             strLine = objCSV_Stream.ReadLine
-            strFileData = Split(strLine, ",")
 
             i = i + 1
             gintCSVLine = i
@@ -1985,29 +1980,23 @@ Public Class mFrmMT0580
 
     Private Sub SubDataTable_Tenpo()
         Dim cols(0) As DataColumn
-        Dim objTenpo As clsTENPO.mclsTENPO
         ' The primary key on CD lets FncTenpo_Check use Rows.Find instead of a query per row.
         cols(0) = gdtbTenpo.Columns.Add("CD", GetType(Integer))
         gdtbTenpo.PrimaryKey = cols
 
-        objTenpo = gobjTenpo
-        objTenpo.mintKAISYA = gintIni会社
-        objTenpo.fncSQL_DataTable_Index_Get(gdtbTenpo)
-        objTenpo = Nothing
+        gobjTenpo.mintKAISYA = gintIni会社
+        gobjTenpo.fncSQL_DataTable_Index_Get(gdtbTenpo)
 
 
     End Sub
 
     Private Sub SubDataTable_Tanto()
         Dim cols2(0) As DataColumn
-        Dim objTanto As clsTANTO.mclsTANTO
         cols2(0) = gdtbTanto.Columns.Add("CD", GetType(Long))
         gdtbTanto.PrimaryKey = cols2
 
-        objTanto = gobjTanto
-        objTanto.mintKAISYA = gintIni会社
-        objTanto.fncSQL_DataTable_Index_Get(gdtbTanto)
-        objTanto = Nothing
+        gobjTanto.mintKAISYA = gintIni会社
+        gobjTanto.fncSQL_DataTable_Index_Get(gdtbTanto)
 
     End Sub
 
@@ -2273,7 +2262,6 @@ Public Class mFrmMT0580
 
     Private Function subPDFFile_Out() As Integer
 
-        Dim strFile As String
         Dim intRTN As Integer
 
 
@@ -2294,7 +2282,6 @@ Public Class mFrmMT0580
 
         gobjCommDB.pfcCSV_Write_Main()
 
-        strFile = gobjCommDB.mstrCSV_Write_File_Name
         intRTN = gobjCommDB.mintCSV_Write_Status
 
         If intRTN = 0 Then
@@ -2528,7 +2515,7 @@ Public Class mFrmMT0580
                         End If
                     End If
                     If blnFnc_KEY = False Then Exit For
-                    If Int(gintTOKTR_Co Mod 100) = 0 Then
+                    If gintTOKTR_Co Mod 100 = 0 Then
                         lblTOKBI_Co.Text = Format(gintTOKTR_Co, "#,##0")
                         lblTOKBI_Co.Refresh()
                     End If
@@ -2695,7 +2682,6 @@ Public Class mFrmMT0580
         Txt終了日付.Text = ""
         txt開始時間.Text = ""
         txt終了時間.Text = ""
-        lblTOKBI_Co.Text = ""
 
         btnTenpo.Visible = True
         lblTenpoNM.Visible = True
