@@ -59,12 +59,12 @@ Namespace DataDynamics.ActiveReports
 
         ''' <summary>セクションを頁の (X, Y) に描く（背景・文字・線を頁の描画リストへ）</summary>
         Friend Sub subDraw(ByVal objPage As Page, ByVal sngX As Single, ByVal sngY As Single, ByVal sngW As Single)
-            If BackColor.A > 0 Then objPage.subAdd(0, New RectangleF(sngX, sngY, sngW, Height), "", BackColor, 0, False, 0)
+            If BackColor.A > 0 Then objPage.subAdd(0, New RectangleF(sngX, sngY, sngW, Height), "", BackColor, 0, False, StringAlignment.Near)
             For Each ctl As ARControl In Controls
                 If Not ctl.Visible Then Continue For
                 Dim rct As New RectangleF(sngX + ctl.Left, sngY + ctl.Top, ctl.Width, ctl.Height)
                 If TypeOf ctl Is Line Then
-                    objPage.subAdd(2, rct, "", Color.Black, 0, False, 0)
+                    objPage.subAdd(2, rct, "", Color.Black, 0, False, StringAlignment.Near)
                 ElseIf ctl.Text <> "" Then
                     objPage.subAdd(1, rct, ctl.Text, Color.Black, ctl.FontSize, ctl.Bold, ctl.Alignment)
                 End If

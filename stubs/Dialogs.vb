@@ -161,7 +161,7 @@ Namespace frm店舗選択
         Public mudtTENPO_SET() As udtTENPO_SET
 
         Private mudtWork As New List(Of udtTENPO_SET)
-        Private WithEvents lstTenpo As New CheckedListBox
+        Private lstTenpo As New CheckedListBox
 
         Public Sub New()
             MyBase.New(360, 440)
