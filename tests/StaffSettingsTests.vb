@@ -63,7 +63,7 @@ Public Class StaffSettingsTests
                     subKey(f, Keys.F12)
                 End Sub,
                 Sub(f)
-                    strOpened = CType(f.GetType().GetField("owner", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(f), FileDialog).InitialDirectory
+                    strOpened = FncField(Of FileDialog)(f, "owner").InitialDirectory
                     f.DialogResult = DialogResult.Cancel
                 End Sub)
             subKey(frm, Keys.F5, True)

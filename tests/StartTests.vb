@@ -13,7 +13,7 @@ Public Class StartTests
         Assert.StartsWith("Ver ", frm.CntHP.mcntHP_NAME(2))
         Assert.Equal("1", frm.CntHP.mcntHP_NAME(4))
         Assert.Equal("1", frm.CntHP.mcntHP_NAME(6))
-        Assert.Equal(1, CInt(frm.CntHP.mcntHP_NAME(8)))
+        Assert.Equal("1", frm.CntHP.mcntHP_NAME(8))
         Assert.Equal("山田　太郎", frm.CntHP.mcntHP_NAME(9))
 
         For Each i In {1, 3, 9, 11, 13, 17, 21}

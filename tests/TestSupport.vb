@@ -95,7 +95,7 @@ Public Module TestSupport
         Return strDir
     End Function
 
-    ''' <summary>CSV ファイルを Shift_JIS（取込側の Encoding.Default に合う文字）で書く</summary>
+    ''' <summary>CSV ファイルを取込側と同じ Encoding.Default で書く</summary>
     Public Function FncCSV作成(ByVal strName As String, ByVal ParamArray strLines() As String) As String
         Dim strDir As String = Path.Combine(Path.GetTempPath(), "mt0580-test")
         Directory.CreateDirectory(strDir)
@@ -113,7 +113,6 @@ End Module
 Public Class DialogAnswerer
     Implements IDisposable
 
-    Private Const C_Flags As BindingFlags = BindingFlags.NonPublic Or BindingFlags.Instance
     Private WithEvents mtmr As New Timer With {.Interval = 150}
     Private ReadOnly mque As New Queue(Of Action(Of Form))
     ''' <summary>表示されたメッセージボックスの本文</summary>
@@ -144,7 +143,7 @@ Public Class DialogAnswerer
         mlstDone.Add(frmTop)
         mlstForm.Add(frmTop.GetType().Name)
         If frmTop.GetType().Name = "MessageBoxForm" Then
-            mlstMsg.Add(CStr(frmTop.GetType().GetField("msgbox_text", C_Flags).GetValue(frmTop)))
+            mlstMsg.Add(FncField(Of String)(frmTop, "msgbox_text"))
         End If
         If mque.Count > 0 Then
             ' 応答はタイマーの外で行う（Mono のタイマーは Tick の中では止まるので、応答の中のキーから開くダイアログにも答えられるように）
@@ -167,9 +166,9 @@ Public Class DialogAnswerer
     ''' <summary>ファイルダイアログでファイルを選ぶ</summary>
     Public Shared Function FileName(ByVal strFile As String) As Action(Of Form)
         Return Sub(f)
-                   Dim dlg As Object = f.GetType().GetField("owner", C_Flags).GetValue(f)
-                   CType(GetType(FileDialog).GetField("fileNameComboBox", C_Flags).GetValue(dlg), ComboBox).Text = strFile
-                   CType(GetType(FileDialog).GetField("openSaveButton", C_Flags).GetValue(dlg), Button).PerformClick()
+                   Dim dlg As Object = FncField(Of Object)(f, "owner")
+                   FncField(Of ComboBox)(dlg, "fileNameComboBox").Text = strFile
+                   FncField(Of Button)(dlg, "openSaveButton").PerformClick()
                End Sub
     End Function
 
