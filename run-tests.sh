@@ -1,5 +1,5 @@
 #!/usr/bin/env bash
-# 必要なもの（Mono, Xvfb, 日本語フォント）を入れ、データベースの代わりを起動し、ビルドしてテストを実行する。
+# 必要なもの（Mono, Xvfb, 日本語フォント, PostgreSQL 15）を入れ、データベースの代わりを起動し、ビルドしてテストを実行する。
 set -euo pipefail
 cd "$(dirname "$0")"
 need=()
